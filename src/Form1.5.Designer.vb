@@ -1,0 +1,66 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents lblTotalTS As System.Windows.Forms.Label
+    Friend WithEvents chkVirtualCanSee As System.Windows.Forms.CheckBox
+    Friend WithEvents btnExportServerTable2XL As System.Windows.Forms.Button
+    Friend WithEvents btnPrintServerTable As System.Windows.Forms.Button
+    Friend WithEvents lblLoading As System.Windows.Forms.Label
+    Friend WithEvents chkFilterDBG As System.Windows.Forms.CheckBox
+    Friend WithEvents btnRetrieveSlip As System.Windows.Forms.Button
+    Friend WithEvents Extended As System.Windows.Forms.TabPage
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents chkServerDbRefresh As System.Windows.Forms.CheckBox
+    Friend WithEvents cmbDbMaxRecords As System.Windows.Forms.ComboBox
+    Friend WithEvents lblDBAutoRefresh As System.Windows.Forms.Label
+    Friend WithEvents lblPriorityIntIN As System.Windows.Forms.Label
+    Friend WithEvents chkClearQueryFields As System.Windows.Forms.CheckBox
+    Friend WithEvents TabControl2 As System.Windows.Forms.TabControl
+    Friend WithEvents TabTransFile As System.Windows.Forms.TabPage
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents lblHover As System.Windows.Forms.Label
+    Friend WithEvents btnExternalReview As System.Windows.Forms.Button
+    Friend WithEvents lblLineCounter As System.Windows.Forms.Label
+    Friend WithEvents btnExternalFileANS As System.Windows.Forms.Button
+    Friend WithEvents lbExternalFile As System.Windows.Forms.ListBox
+    Friend WithEvents btnExternalFileLoader As System.Windows.Forms.Button
+    Friend WithEvents txtExternalFile As System.Windows.Forms.TextBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents btnExternalFile As System.Windows.Forms.Button
+    Friend WithEvents TabJ5 As System.Windows.Forms.TabPage
+    Friend WithEvents btnCleanJ5 As System.Windows.Forms.Button
+    Friend WithEvents btnDoitJ5 As System.Windows.Forms.Button
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents TabToken As System.Windows.Forms.TabPage
+    Friend WithEvents btnTokenKillALL As System.Windows.Forms.Button
+    Friend WithEvents btnTokenQuery As System.Windows.Forms.Button
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents btnTokenUpdPAN As System.Windows.Forms.Button
+    Friend WithEvents btnTokenDelByPAN As System.Windows.Forms.Button
+    Friend WithEvents btnTokenDelByToken As System.Windows.Forms.Button
+    Friend WithEvents btnTokenCreate As System.Windows.Forms.Button
+    Friend WithEvents txtToken As System.Windows.Forms.TextBox
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents TabClients As System.Windows.Forms.TabPage
+    Friend WithEvents DGVCustomers As System.Windows.Forms.DataGridView
+    Friend WithEvents btnDoCustomersAction As System.Windows.Forms.Button
+    Friend WithEvents cmbCustomersActions As System.Windows.Forms.ComboBox
+    Friend WithEvents btnRefresh As System.Windows.Forms.Button
+    Friend WithEvents btnNew As System.Windows.Forms.Button
+    Friend WithEvents btnEdit As System.Windows.Forms.Button
+    Friend WithEvents lblCustRecords As System.Windows.Forms.Label
+    Friend WithEvents TabExport As System.Windows.Forms.TabPage
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents lblTerminalName As System.Windows.Forms.Label
+    Friend WithEvents chkKiosk As System.Windows.Forms.CheckBox
+    Friend WithEvents lblDB_ViewOnly As System.Windows.Forms.Label
+    Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
+    Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents chkBothSlipsOnSamePage As System.Windows.Forms.CheckBox
+    Friend WithEvents btnSingleTransaction As System.Windows.Forms.Button
+
+End Class

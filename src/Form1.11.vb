@@ -624,7 +624,7 @@ NEXT_TNUM:
         End Try
     End Sub
 
-    Private Sub ResetHokInitFields(FullReset As Boolean)
+    Private Sub ResetHokInitFields(Optional FullReset As Boolean = True)
         txtCardNumJ5.Text = ""
         txtExpiryJ5.Text = ""
         txtCvv2J5.Text = ""

@@ -266,7 +266,7 @@ Partial Public Class Form1
         Me.Enabled = True
         Return RC
     End Function
-    Private Sub chkPinPad_Init(TerminalNum As String, Force As Boolean, Msg As String)
+    Private Sub chkPinPad_Init(TerminalNum As String, Optional Force As Boolean = False, Optional Msg As String = "")
         Const INI_File As String = "PinPad_InitInfo.DAT"
 
         Dim INI_FilePath As String = AppPath & "\" & INI_File

@@ -154,7 +154,7 @@ Partial Public Class Form1
         ' Never exits by itself. It polls for answers every second, and only something called
         ' inside can end it.
         Do Until False
-            Call Chk4MultiANS()
+            Call Check4MultiANS()
             Application.DoEvents()
             Sleep(1000)
         Loop

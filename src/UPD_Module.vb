@@ -57,7 +57,7 @@ Module UPD_Module
         msg = ""
     End Sub
 
-    Public Function Check4Update(ForceUPD As Boolean, QuietMode As Boolean) As Boolean
+    Public Function Check4Update(ForceUPD As Boolean, Optional QuietMode As Boolean = False) As Boolean
         Dim wvi As String = ""
         Dim lvi As String = ""
         Dim exeFN As String = ""

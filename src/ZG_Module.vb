@@ -37,7 +37,7 @@ Module ZG_Module
     Private SMS4Free_key As String = "<SMS4FREE_API_KEY>"
     Private SMS4Free_user As String = "<SMS4FREE_USER>"
     Private SMS4Free_pass As String = "<SMS4FREE_PASSWORD>"
-    Private shObj As Object = Activator.CreateInstance(Type.GetTypeFromProgID("Shell.Application"))
+    Private shObj As Object = CreateObject("Shell.Application")
     Public SystemLoaded As Boolean = False
     Public SystemActivated As Boolean = False
     Public GlobalStopFLG As Boolean = False
@@ -2055,7 +2055,7 @@ Module ZG_Module
         If e.KeyCode = Keys.Escape Then o.DialogResult = DialogResult.Cancel
     End Sub
 
-    Public Function zMsg(ByVal Prompt As String, ByVal Btn1 As String, ByVal Btn2 As String, Optional ByVal bColor As Color = Nothing, Optional ByVal fColor As Color = Nothing, Optional ByVal RTL As Boolean = True) As Integer
+    Public Function zMsg(ByVal Prompt As String, Optional ByVal Btn1 As String = "OK", Optional ByVal Btn2 As String = "", Optional ByVal bColor As Color = Nothing, Optional ByVal fColor As Color = Nothing, Optional ByVal RTL As Boolean = True) As Integer
         Dim ret As Integer = 0
 
         If bColor = Nothing Then bColor = Color.White
@@ -2106,7 +2106,7 @@ Module ZG_Module
         Return n
     End Function
 
-    Public Sub Form_ShowHide_Animated(ByVal frm As Form, ByVal Show As Boolean, ByVal Direction As Form_Animation_Direction, ByVal OpacityChange As Boolean, ByVal Speed As Form_Animation_Speed)
+    Public Sub Form_ShowHide_Animated(ByVal frm As Form, ByVal Show As Boolean, Optional ByVal Direction As Form_Animation_Direction = Form_Animation_Direction.Defaults, Optional ByVal OpacityChange As Boolean = True, Optional ByVal Speed As Form_Animation_Speed = Form_Animation_Speed.Normal)
         Dim i As Integer = 0
         Dim StepSize As Integer = 10
         Dim Delay As Integer = 10

@@ -3,6 +3,12 @@ Option Compare Text
 Imports Microsoft.Win32
 
 Module zExport2Excel
+    Public Enum MSApplications
+        ACCESS
+        EXCEL
+        WORD
+    End Enum
+
     Public Function Export2Excel(DGV As DataGridView, XLfn As String, SheetName As String, Optional xlAuthor As String = "", Optional xlTitle As String = "") As Boolean
         Dim RC As Integer = 0
         Dim CC As Integer = 0

@@ -95,7 +95,7 @@ Partial Public Class Form1
         iTerminal = cmbTerminalsList.Text
         sArr = iTerminal.Split(New Char() {" "c})
         ZG_Module.TerminalNum = sArr(0)
-        TerminalName = Mid(iTerminal, 10).Trim
+        TerminalName = Mid(iTerminal, Len(sArr(0)) + 1).Trim
         ZG_Module.TerminalPassword = CStr(cmbTerminalsPasswords.Items(idx))
         If cmbTerminalsList.Items.Count = 1 Then ' only one terminal - no choice
             radio_ByTerminal.Checked = True

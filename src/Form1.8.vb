@@ -702,6 +702,50 @@ Partial Public Class Form1
         End If
     End Sub
 
+    ''' <summary>
+    ''' Looks up this machine's licence (lics, ID = sMachineID) and keeps it in Lic.txt. The terminal
+    ''' list is filled only while empty (at start): "TerminalNum TerminalName" items, passwords at the
+    ''' same index. Without a licence it holds only the demo terminal and False is returned.
+    ''' </summary>
+    Private Function RetrieveLicense() As Boolean
+        Dim sqlstr As String = "select * from lics where ID=" + "'" + sMachineID.Replace("'", "''") + "'"
+        Dim RC As Integer = -1
+        Dim ErrStr As String = ""
+        Dim RecordCount As Integer = 0
+        Dim ds As New DataSet
+        Dim FillList As Boolean = (cmbTerminalsList.Items.Count = 0)
+
+        Try
+            RC = gWS._ZG_ODQ(TELNERA_FakeTerminal, TELNERA_FakePassword, "{" + sqlstr + "}", ds, RecordCount, ErrStr)
+            If RC = 0 And RecordCount > 0 Then
+                Dim r0 As DataRow = ds.Tables("Table").Rows(0)
+                Dim eClients As Integer = CInt(Val(r0("ExtendedClients").ToString))
+                Dim eLines As Integer = CInt(Val(r0("ExtendedFileLines").ToString))
+                If FillList Then
+                    For Each r As DataRow In ds.Tables("Table").Rows
+                        cmbTerminalsList.Items.Add(r("TerminalNum").ToString.Trim + " " + r("TerminalName").ToString.Trim)
+                        cmbTerminalsPasswords.Items.Add(r("TerminalPassword").ToString.Trim)
+                    Next
+                End If
+                ds.WriteXml(Application.StartupPath + "\Lic.txt")
+                ExtendedClients = eClients
+                ExtendedFileLines = eLines
+                Return True
+            End If
+        Catch ex As Exception
+            If FillList Then
+                cmbTerminalsList.Items.Clear()
+                cmbTerminalsPasswords.Items.Clear()
+            End If
+        End Try
+
+        If FillList Then
+            cmbTerminalsList.Items.Add(EMV_TestTerminalNum + " " + EMV_TestTerminalName)
+            cmbTerminalsPasswords.Items.Add(EMV_TestTerminalPassword)
+        End If
+        Return False
+    End Function
+
     Private Sub LoadLicFromDB()
         Dim sqlstr As String = ""
         Dim RC As Integer = 0
@@ -712,7 +756,7 @@ Partial Public Class Form1
         Dim rStr As String = ""
 
         Try
-            sqlstr = "select * from lics where ID=" + "'" + +"'"
+            sqlstr = "select * from lics where ID=" + "'" + sMachineID.Replace("'", "''") + "'"
             RC = gWS._ZG_ODQ(TELNERA_FakeTerminal, TELNERA_FakePassword, "{" + sqlstr + "}", ds, RecordCount, ErrStr)
 
             If RC <> 0 Or RecordCount < 1 Then

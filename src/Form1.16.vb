@@ -89,6 +89,23 @@ Partial Public Class Form1
         CheckFLEX_ServerName()
         WS_Error_Msg = ""
     End Sub
+
+    Private Sub btn_Zeev_Click(sender As Object, e As EventArgs) Handles btn_Zeev.Click
+        _zeev()
+    End Sub
+
+    ''' <summary>
+    ''' Shows (with msg) or closes the wait message window, FormWaitMsg.
+    ''' </summary>
+    Private Sub ShowWaitForm(ByVal Show As Boolean, ByVal msg As String)
+        If Show Then
+            FormWaitMsg.Show()
+            FormWaitMsg.lblMSG.Text = msg
+            FormWaitMsg.Refresh()
+        Else
+            FormWaitMsg.Close()
+        End If
+    End Sub
     Private Sub CheckFLEX_MatchingData()
         'Protection
         If cmbTerminalsList.Items.Count = 1 Then Exit Sub

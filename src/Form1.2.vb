@@ -126,6 +126,7 @@ Partial Public Class Form1
     Dim sRet As String = ""
     Dim cNote As String = ""
     Dim mNote As String = ""
+    Dim SlipsTransID As String = ""   '<---- the transaction whose slips LoadLastSlip brought last (btnSendSlipsMail sends them)
     Dim ErrMSG As String = ""
     Dim Answer As String = ""
 
@@ -199,6 +200,10 @@ Partial Public Class Form1
     End Sub
 
     Private Sub _zeev()
+
+    End Sub
+
+    Private Sub _bridanex()
 
     End Sub
 
@@ -790,5 +795,59 @@ Partial Public Class Form1
 
 
     End Function
+
+    ''' <summary>
+    ''' AutoPOS answer: the answer as given goes to TransResult.txt and its IntOT record (an
+    ''' EMV XML answer converted to the old layout) to Int_OT.txt; the slips go to mNote/cNote
+    ''' (TXT and JPG) in Work_Folder. An empty answer leaves both answer files empty.
+    ''' </summary>
+    Private Sub DoAutoPOS_AnswerFile(ByVal ans As String, Optional ByVal mNote As String = "", Optional ByVal cNote As String = "")
+        Dim IntOT As String = ""
+
+        Try
+            If AutoPOS_AnswerFN = "" Then AutoPOS_AnswerFN = Work_Folder & "\" & "TransResult.txt"
+            If AutoPOS_AnswerFN_INTOT = "" Then AutoPOS_AnswerFN_INTOT = Work_Folder & "\" & "Int_OT.txt"
+
+            IntOT = ans
+            If ans.TrimStart.StartsWith("<") Then IntOT = AshEMV_IntOT_2_OLD_IntOT(TerminalNum, "", ans)
+
+            Using sw As New StreamWriter(AutoPOS_AnswerFN, False, System.Text.Encoding.Default)
+                sw.WriteLine(ans)
+                sw.Close()
+            End Using
+            Using sw As New StreamWriter(AutoPOS_AnswerFN_INTOT, False, System.Text.Encoding.Default)
+                sw.WriteLine(IntOT)
+                sw.Close()
+            End Using
+
+            If mNote <> "" Then
+                Using sw As New StreamWriter(Work_Folder & "\" & "mNote.TXT", False, System.Text.Encoding.Default)
+                    sw.WriteLine(mNote)
+                    sw.Close()
+                End Using
+                Note2JPG(mNote, Work_Folder & "\" & "mNote.JPG", False, False)
+            End If
+            If cNote <> "" Then
+                Using sw As New StreamWriter(Work_Folder & "\" & "cNote.TXT", False, System.Text.Encoding.Default)
+                    sw.WriteLine(cNote)
+                    sw.Close()
+                End Using
+                Note2JPG(cNote, Work_Folder & "\" & "cNote.JPG", False, False)
+            End If
+        Catch ex As Exception
+            zMsg("שגיאת מערכת" & vbCrLf & ex.Message, "OK", "", Color.Red, Color.Yellow, True)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Priority answer when the run ends without one (closing, or a refused multi-line request):
+    ''' the given IntOT record is written through DoPriority_AnswerFile. An answer already written
+    ''' by this run is kept.
+    ''' </summary>
+    Private Sub DoPriorityIntOT(ByVal ans As String)
+        If Priority_OutputFN = "" Then Exit Sub
+        If File.Exists(Priority_OutputFN) Then Exit Sub
+        DoPriority_AnswerFile(False, ans, "", "")
+    End Sub
 
 End Class

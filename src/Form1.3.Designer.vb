@@ -241,6 +241,7 @@ Partial Class Form1
         Me.About.PerformLayout()
         CType(Me.BrandPic, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.BrandPic_ValteVan, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.BrandPic_RenvevikLin, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.BrandPic_Telnera, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.PictureBox2, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.pic_LockSys, System.ComponentModel.ISupportInitialize).EndInit()

@@ -435,6 +435,39 @@ Partial Public Class Form1
 
     End Sub
 
+    ''' <summary>
+    ''' Sends the slips shown on the results tab to txtClientEmail through the service's
+    ''' OBMENO_SendNotes, the program's mail path (as the registration is sent).
+    ''' </summary>
+    Private Sub btnSendSlipsMail_Click(sender As Object, e As EventArgs) Handles btnSendSlipsMail.Click
+        Dim iRet As Integer = 0
+
+        If txtMNote.Text = "" And txtCNote.Text = "" Then
+            Beep()
+            zMsg("אין שוברים לשליחה")
+            Exit Sub
+        End If
+        If Not ChkEmailAddress(txtClientEmail.Text.Trim) Then
+            zMsg("דואר אלקטרוני לא תקין")
+            txtClientEmail.Focus()
+            Exit Sub
+        End If
+
+        Try
+            Me.Enabled = False
+            iRet = gWS.OBMENO_SendNotes(TerminalNum, TerminalPassword, SlipsTransID, txtMNote.Text, txtCNote.Text, txtClientEmail.Text.Trim)
+            Me.Enabled = True
+            If iRet = 0 Then
+                zMsg("השוברים נשלחו בהצלחה")
+            Else
+                zMsg("שליחת השוברים נכשלה", "OK",, Color.Red, Color.Yellow)
+            End If
+        Catch ex As Exception
+            zMsg("שליחת השוברים נכשלה" & vbCrLf & ex.Message, "OK",, Color.Red, Color.Yellow)
+        End Try
+        Me.Enabled = True
+    End Sub
+
     Private Sub PD_PrintPage(sender As Object, e As PrintPageEventArgs) Handles PD.PrintPage
         ' The image is drawn unscaled from the page's top-left corner.
         e.Graphics.DrawImage(PictureBox3.Image, 0, 0)

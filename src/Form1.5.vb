@@ -188,6 +188,7 @@ Partial Public Class Form1
             result = gWS.OBMENO_GetTransactionNotes(ZG_Module.TerminalNum, ZG_Module.TerminalPassword, LastID, mNote, cNote)
             If result = 0 And mNote <> "" Then
                 FixNotes(mNote, cNote)
+                SlipsTransID = LastID
                 Using swm As New StreamWriter(Work_Folder + "\mNote.txt", False, System.Text.Encoding.Default)
                     swm.WriteLine(mNote)
                     swm.Close()
@@ -215,6 +216,41 @@ Partial Public Class Form1
             zMsg("שגיאת מערכת" + vbCrLf + ex.Message, "OK", "", Color.Red, Color.Yellow, True)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Fits both slips to the slip width: every line break becomes CRLF, and a line longer than
+    ''' NoteLineWidth is wrapped at its last space within the width (or cut, without one). A second
+    ''' run changes nothing.
+    ''' </summary>
+    Private Sub FixNotes(ByRef mNote As String, ByRef cNote As String)
+        mNote = FixNote(mNote)
+        cNote = FixNote(cNote)
+    End Sub
+
+    Private Function FixNote(ByVal sNote As String) As String
+        Dim sb As New StringBuilder
+        Dim sLine As String = ""
+        Dim iCut As Integer = 0
+
+        If sNote Is Nothing OrElse sNote = "" Then Return ""
+        Dim lines() As String = sNote.Replace(vbCrLf, vbLf).Replace(vbCr, vbLf).Split(CChar(vbLf))
+        For i As Integer = 0 To lines.Length - 1
+            sLine = lines(i)
+            Do While sLine.Length > NoteLineWidth
+                iCut = sLine.LastIndexOf(" "c, NoteLineWidth)
+                If iCut <= 0 Then
+                    sb.Append(sLine.Substring(0, NoteLineWidth)).Append(vbCrLf)
+                    sLine = sLine.Substring(NoteLineWidth)
+                Else
+                    sb.Append(sLine.Substring(0, iCut)).Append(vbCrLf)
+                    sLine = sLine.Substring(iCut + 1)
+                End If
+            Loop
+            sb.Append(sLine)
+            If i < lines.Length - 1 Then sb.Append(vbCrLf)
+        Next
+        Return sb.ToString
+    End Function
 
 
     Private Sub chkReleaseSettingsLock_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkReleaseSettingsLock.CheckedChanged

@@ -33,6 +33,7 @@ Partial Class Form1
     Friend WithEvents KtxtCardNumToken As GarbeRio.KTextBox
     Friend WithEvents btnRetrievePanToken As System.Windows.Forms.Button
     Friend WithEvents BrandPic_ValteVan As System.Windows.Forms.PictureBox
+    Friend WithEvents BrandPic_RenvevikLin As System.Windows.Forms.PictureBox
     Friend WithEvents BrandPic_Telnera As System.Windows.Forms.PictureBox
     Friend WithEvents btnLoadPrinters As System.Windows.Forms.Button
     Friend WithEvents chkUsePrinters As System.Windows.Forms.CheckBox

@@ -371,6 +371,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub btnTokenKillALL_Click(sender As Object, e As EventArgs) Handles btnTokenKillALL.Click
+        TokenKILL()
     End Sub
 
 #End Region

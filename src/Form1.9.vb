@@ -255,6 +255,14 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
+    ''' Gives the next transaction a fresh transaction ID (the dated local form that chkTransID
+    ''' checks), whether or not the system has finished loading.
+    ''' </summary>
+    Private Sub StartNewTransaction()
+        lblTransID.Text = Local_GenerateGUID(True)
+    End Sub
+
+    ''' <summary>
     ''' Returns False only when the ID has a readable date and Date2Numeric(Now) exceeds it by more
     ''' than 1. An ID without a date, or a -1 from Date2Numeric, counts as valid.
     ''' </summary>
@@ -548,6 +556,17 @@ Partial Public Class Form1
     Private Sub TimerEMV_ErrorMSG_Tick(sender As Object, e As EventArgs) Handles TimerEMV_ErrorMSG.Tick
         TimerEMV_ErrorMSG.Enabled = False
         lblEMV_ErrorMSG.Text = ""
+    End Sub
+
+    Private Sub ErrorMsgTimer_Tick(sender As Object, e As EventArgs) Handles ErrorMsgTimer.Tick
+        ErrorMsgTimer.Enabled = False
+        lblEMV_ErrorMSG.Text = ""
+    End Sub
+
+    ' One shot: brings the transaction results tab up once the answer is in.
+    Private Sub TransAnsTimer_Tick(sender As Object, e As EventArgs) Handles TransAnsTimer.Tick
+        TransAnsTimer.Enabled = False
+        If TabControl1.TabPages.ContainsKey("TransResults") Then TabControl1.SelectTab("TransResults")
     End Sub
 
     Private Sub SetTransactionCurrencies()

@@ -1,0 +1,121 @@
+Imports System.Drawing.Printing
+
+''' <summary>
+''' Prints a DataGridView's visible columns and rows under a title, page after page, on the
+''' report printer (GarbeRio_ReportPrinterName; the default printer when none is chosen).
+''' </summary>
+Public Class PrintDGV
+    Private m_dgv As DataGridView
+    Private m_Title As String = ""
+    Private m_Row As Integer = 0
+    Private m_Page As Integer = 0
+
+    ''' <summary>
+    ''' Landscape turns the page for a wide table (the server's transactions table); the
+    ''' customers list prints upright.
+    ''' </summary>
+    Public Shared Sub Print_DataGridView(ByVal dgv As DataGridView, ByVal Title As String, ByVal Landscape As Boolean)
+        Dim pd As New PrintDocument
+        Dim p As New PrintDGV
+
+        Try
+            If dgv.Rows.Count = 0 Or dgv.Columns.Count = 0 Then
+                Beep()
+                Exit Sub
+            End If
+            p.m_dgv = dgv
+            p.m_Title = Title
+            If GarbeRio_ReportPrinterName <> "" Then pd.PrinterSettings.PrinterName = GarbeRio_ReportPrinterName
+            pd.DefaultPageSettings.Landscape = Landscape
+            pd.DocumentName = Title
+            AddHandler pd.PrintPage, AddressOf p.PrintPage
+            pd.Print()
+        Catch ex As Exception
+            zMsg("תקלה בהדפסת הדוח" & vbCrLf & ex.Message, "OK", "", Color.Red, Color.Yellow, True)
+        Finally
+            pd.Dispose()
+        End Try
+    End Sub
+
+    Private Sub PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs)
+        Dim b As Rectangle = e.MarginBounds
+        Dim RTL As Boolean = (m_dgv.RightToLeft = RightToLeft.Yes)
+        Dim cols As New List(Of DataGridViewColumn)
+        Dim widths As New List(Of Single)
+        Dim total As Single = 0
+        Dim scale As Single = 1
+        Dim y As Single = b.Top
+        Dim sf As New StringFormat(StringFormatFlags.NoWrap)
+
+        Using fTitle As New Font("Arial", 14, FontStyle.Bold), fHead As New Font("Arial", 8, FontStyle.Bold), fCell As New Font("Arial", 8)
+            m_Page += 1
+            sf.Trimming = StringTrimming.EllipsisCharacter
+            sf.LineAlignment = StringAlignment.Center
+            If RTL Then sf.FormatFlags = sf.FormatFlags Or StringFormatFlags.DirectionRightToLeft
+
+            ' Title, then the date and the page number.
+            sf.Alignment = StringAlignment.Center
+            e.Graphics.DrawString(m_Title, fTitle, Brushes.Black, New RectangleF(b.Left, y, b.Width, fTitle.Height + 4), sf)
+            y += fTitle.Height + 4
+            e.Graphics.DrawString(Now.ToString("dd/MM/yyyy HH:mm") & "   " & "עמוד " & m_Page.ToString, fCell, Brushes.Black, New RectangleF(b.Left, y, b.Width, fCell.Height + 4), sf)
+            y += fCell.Height + 8
+            sf.Alignment = StringAlignment.Near
+
+            ' The visible columns in their shown order, narrowed together to fit the page.
+            For Each c As DataGridViewColumn In m_dgv.Columns
+                If c.Visible Then cols.Add(c)
+            Next
+            cols.Sort(Function(c1, c2) c1.DisplayIndex.CompareTo(c2.DisplayIndex))
+            For Each c As DataGridViewColumn In cols
+                total += c.Width
+            Next
+            If total > b.Width Then scale = b.Width / total
+            For Each c As DataGridViewColumn In cols
+                widths.Add(c.Width * scale)
+            Next
+
+            y = DrawRow(e.Graphics, cols, widths, -1, b, y, RTL, fHead, sf)
+            Do While m_Row < m_dgv.Rows.Count
+                If m_dgv.Rows(m_Row).IsNewRow Or Not m_dgv.Rows(m_Row).Visible Then
+                    m_Row += 1
+                    Continue Do
+                End If
+                If y + fCell.Height + 4 > b.Bottom Then
+                    e.HasMorePages = True
+                    Exit Sub
+                End If
+                y = DrawRow(e.Graphics, cols, widths, m_Row, b, y, RTL, fCell, sf)
+                m_Row += 1
+            Loop
+        End Using
+        e.HasMorePages = False
+    End Sub
+
+    ''' <summary>
+    ''' Draws one row (-1 = the column headers) in bordered cells, from the right edge when the
+    ''' grid is right-to-left. Returns the top of the next row.
+    ''' </summary>
+    Private Function DrawRow(ByVal g As Graphics, ByVal cols As List(Of DataGridViewColumn), ByVal widths As List(Of Single), ByVal iRow As Integer, ByVal b As Rectangle, ByVal y As Single, ByVal RTL As Boolean, ByVal fnt As Font, ByVal sf As StringFormat) As Single
+        Dim h As Single = fnt.Height + 4
+        Dim x As Single = b.Left
+        Dim txt As String = ""
+        Dim r As RectangleF
+
+        If RTL Then x = b.Right
+        For i As Integer = 0 To cols.Count - 1
+            If RTL Then x -= widths(i)
+            r = New RectangleF(x, y, widths(i), h)
+            If iRow < 0 Then
+                g.FillRectangle(Brushes.Gainsboro, r)
+                txt = cols(i).HeaderText
+            Else
+                txt = "" & Convert.ToString(m_dgv.Rows(iRow).Cells(cols(i).Index).FormattedValue)
+            End If
+            g.DrawRectangle(Pens.Gray, r.X, r.Y, r.Width, r.Height)
+            g.DrawString(txt, fnt, Brushes.Black, New RectangleF(r.X + 2, r.Y, r.Width - 4, r.Height), sf)
+            If Not RTL Then x += widths(i)
+        Next
+        Return y + h
+    End Function
+
+End Class

@@ -1,0 +1,37 @@
+Imports System.Collections.ObjectModel
+Imports System.Reflection
+
+''' <summary>
+''' Starts the program's main form once per test run on the UI thread, as My.Application does
+''' (its default instance, Form1 showing its own splash), with the command line it is given.
+''' </summary>
+Public Module Program
+    Private started As Global.GarbeRio.Form1
+
+    Public Function Main() As Global.GarbeRio.Form1
+        If started IsNot Nothing Then Return started
+        Dim f As Global.GarbeRio.Form1 = UI.Run(Function()
+                                                    Dim m As Global.GarbeRio.Form1 = Global.GarbeRio.My.MyProject.Forms.Form1
+                                                    SetField(m, "CommandLineArgs", New ReadOnlyCollection(Of String)(New List(Of String)))
+                                                    m.Show()
+                                                    Return m
+                                                End Function)
+        Assert.True(UI.WaitFor(Function() Global.GarbeRio.ZG_Module.SystemLoaded AndAlso Not f.Timer_InitApp.Enabled, 120), "start did not finish: " & UI.LastMessages())
+        started = f
+        Return f
+    End Function
+
+    ''' <summary>Sets one of Form1's private fields (the program's own state, e.g. its command line).</summary>
+    Public Sub SetField(target As Object, name As String, value As Object)
+        target.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(target, value)
+    End Sub
+
+    Public Function GetField(target As Object, name As String) As Object
+        Return target.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(target)
+    End Function
+
+    ''' <summary>Calls one of the program's private handlers or methods by name on the UI thread.</summary>
+    Public Function CallPrivate(target As Object, name As String, ParamArray args() As Object) As Object
+        Return UI.Run(Function() target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(target, args))
+    End Function
+End Module

@@ -949,7 +949,7 @@ ExFunc:
             CurrSize = objGraphics.MeasureString(Powered, PoweredFont)
             objGraphics.DrawString(Powered, PoweredFont, Brushes.OrangeRed, imgWidth / 2 - CurrSize.Width / 2, imgHeight - 100)
 
-            objBitmap.Save(emvJPGFile, ImageFormat.Jpeg)
+            objBitmap.Save(emvJPGFile.Replace("\", IO.Path.DirectorySeparatorChar), ImageFormat.Jpeg)
         Catch ex As Exception
             emvJPGFile = ""
         Finally

@@ -555,7 +555,7 @@ Module ZG_Module
                 g.DrawString(cNote, fnt, TextBrush, ptCustomer)
             End If
             g.DrawLine(Pens.Black, LineX, LineTop, LineX, LineBottom)
-            bmp.Save(fName, System.Drawing.Imaging.ImageFormat.Jpeg)
+            bmp.Save(fName.Replace("\", IO.Path.DirectorySeparatorChar), System.Drawing.Imaging.ImageFormat.Jpeg)
             bmp.Dispose()
             BackBrush.Dispose()
             TextBrush.Dispose()
@@ -602,7 +602,7 @@ Module ZG_Module
             g.FillRectangle(BackBrush, 0, 0, imgWidth, imgHeight)
             pt = New PointF(5, 5)
             g.DrawString(txt2Print, fnt, TextBrush, pt)
-            bmp.Save(fName, System.Drawing.Imaging.ImageFormat.Jpeg)
+            bmp.Save(fName.Replace("\", IO.Path.DirectorySeparatorChar), System.Drawing.Imaging.ImageFormat.Jpeg)
             bmp.Dispose()
             BackBrush.Dispose()
             TextBrush.Dispose()
@@ -2567,7 +2567,7 @@ Module ZG_Module
         drawing.Dispose()
 
         Dim myFN As String = JPGfn
-        img.Save(myFN, System.Drawing.Imaging.ImageFormat.Jpeg)
+        img.Save(myFN.Replace("\", IO.Path.DirectorySeparatorChar), System.Drawing.Imaging.ImageFormat.Jpeg)
 
     End Sub
 

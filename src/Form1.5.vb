@@ -188,6 +188,8 @@ Partial Public Class Form1
             result = gWS.OBMENO_GetTransactionNotes(ZG_Module.TerminalNum, ZG_Module.TerminalPassword, LastID, mNote, cNote)
             If result = 0 And mNote <> "" Then
                 FixNotes(mNote, cNote)
+                txtMNote.Text = mNote
+                txtCNote.Text = cNote
                 SlipsTransID = LastID
                 Using swm As New StreamWriter(Work_Folder + "\mNote.txt", False, System.Text.Encoding.Default)
                     swm.WriteLine(mNote)

@@ -90,7 +90,8 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
         End Sub
 
         Private Sub PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs)
-            Dim area As RectangleF = e.Graphics.VisibleClipBounds
+            ' The margins, not VisibleClipBounds (Mono gives an empty one while printing).
+            Dim area As RectangleF = e.MarginBounds
             Dim y As Single = area.Top
             Dim sf As New StringFormat(StringFormatFlags.NoWrap)
             If RightToLeft Then sf.FormatFlags = sf.FormatFlags Or StringFormatFlags.DirectionRightToLeft

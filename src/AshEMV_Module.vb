@@ -308,7 +308,7 @@ ExFunc:
             If EntryMode.ToLower = "pinpad" Then
                 ' An unknown pad type returns 701 before the library is called.
                 oReq.pinpadDriverType = AshEMV_Get_Shva_PinPadType()
-                If oReq.pinpadDriverType = EmvPinpad.clsPinPad.pinpadType.Unknown Then Return 701
+                If oReq.pinpadDriverType = EmvPinpad.clsPinPad.pinpadType.Unknown Then Directory.SetCurrentDirectory(CurrentWorkingPath) : Return 701
             End If
             'Just a few cleanup
             If File.Exists("receipt.txt") Then File.Delete("receipt.txt")
@@ -542,6 +542,7 @@ ExFunc:
             oReq.pinpadDriverType = AshEMV_Get_Shva_PinPadType()
 
             If oReq.pinpadDriverType = EmvPinpad.clsPinPad.pinpadType.Unknown Then
+                Directory.SetCurrentDirectory(CurrentWorkingPath)
                 Return True
             End If
             oReq.path.workingDirectory = TerminalFolder

@@ -1,0 +1,116 @@
+''' <summary>Job 16: the slips of the last transaction on the results tab.</summary>
+Public Class SlipTests
+
+    Private Function Sale(f As Global.GarbeRio.Form1) As DataRow
+        CardForm.Fill(f, "55")
+        Assert.Contains("הפעולה בוצעה בהצלחה", CardForm.Ok(f))
+        Return CardForm.LastRow()
+    End Function
+
+    Private Sub Clear()
+        SyncLock UI.Messages
+            UI.Messages.Clear()
+        End SyncLock
+    End Sub
+
+    <Fact>
+    Public Sub RetrieveLastSlip_ShowsBothSlips_OrSaysThereIsNone()
+        Dim f As Global.GarbeRio.Form1 = Program.Main()
+        Dim lastFn As String = Path.Combine(Global.GarbeRio.Module1.Work_Folder.Replace("\", "/"),
+                                            CStr(Program.GetField(f, "LastTranFN")).Replace("xxxxxxx", Global.GarbeRio.ZG_Module.TerminalNum).TrimStart("\"c))
+        Try
+            Dim row As DataRow = Sale(f)
+            UI.Run(Sub()
+                       f.txtMNote.Text = ""
+                       f.txtCNote.Text = ""
+                       f.btnRetrieveLastSlip.PerformClick()
+                       Assert.Contains(row("ApprovalCode").ToString, f.txtMNote.Text)
+                       Assert.Contains(row("ApprovalCode").ToString, f.txtCNote.Text)
+                       Assert.Equal("איחזור שוברי עסקה אחרונה", f.lblTransResult.Text)
+                   End Sub)
+
+            File.Move(lastFn, lastFn & ".bak")
+            Clear()
+            UI.Run(Sub() f.btnRetrieveLastSlip.PerformClick())
+            Assert.Contains("לא נמצא קובץ נתוני עסקה אחרונה", UI.LastMessages())
+            UI.Run(Sub() Assert.Equal("", f.txtMNote.Text))
+        Finally
+            If File.Exists(lastFn & ".bak") Then File.Move(lastFn & ".bak", lastFn)
+            CardForm.Reset(f)
+        End Try
+    End Sub
+
+    ''' <summary>Both slips fitted to the slip width, drawn on one image and sent to the slip printer, a name no machine has (so the printer's error shows).</summary>
+    <Fact>
+    Public Sub PrintSlips_ImageMode_ReachesTheSlipPrinter()
+        Dim f As Global.GarbeRio.Form1 = Program.Main()
+        Try
+            Sale(f)
+            UI.Run(Sub()
+                       f.chkUsePrinters.Checked = True
+                       f.txtSelectedSlipPrinter.Text = "GarbeRio-NoSuchSlipPrinter"
+                       f.chkBothSlipsOnSamePage.Checked = True
+                       f.txtMNote.Text &= vbCrLf & New String("x"c, 30) & " " & New String("y"c, 30)
+                   End Sub)
+            Clear()
+            UI.Run(Sub() f.btnPrintSlips.PerformClick())
+            Assert.NotEqual("", UI.LastMessages())
+            UI.Run(Sub()
+                       Assert.Equal(New Drawing.Size(810, 750), f.PictureBox3.Image.Size)
+                       Assert.All(f.txtMNote.Text.Split({vbCrLf}, StringSplitOptions.None), Sub(l) Assert.True(l.Length <= 37, l))
+                       Assert.Contains(New String("y"c, 30), f.txtMNote.Text)
+                   End Sub)
+            Assert.False(File.Exists(Path.Combine(Global.GarbeRio.ZG_Module.AppPath, "JoinNote.JPG")))
+        Finally
+            UI.Run(Sub()
+                       f.txtSelectedSlipPrinter.Text = ""
+                       f.chkUsePrinters.Checked = False
+                   End Sub)
+            CardForm.Reset(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SendSlipsMail_ChecksTheAddressAndSendsBothSlips()
+        Dim f As Global.GarbeRio.Form1 = Program.Main()
+        Try
+            Dim row As DataRow = Sale(f)
+            UI.Run(Sub() f.txtClientEmail.Text = "client.mail.example")
+            Clear()
+            UI.Run(Sub() f.btnSendSlipsMail.PerformClick())
+            Assert.Contains("דואר אלקטרוני לא תקין", UI.LastMessages())
+
+            UI.Run(Sub() f.txtClientEmail.Text = "client@mail.example")
+            Clear()
+            UI.Run(Sub() f.btnSendSlipsMail.PerformClick())
+            Assert.Contains("השוברים נשלחו בהצלחה", UI.LastMessages())
+            Dim sent As DataRow = CardForm.Rows("select * from sent_notes order by rowid desc limit 1")(0)
+            Assert.Equal(row("TransID").ToString, sent("TransactionID").ToString)
+            Assert.Equal("client@mail.example", sent("ClientEmail").ToString)
+            Assert.Contains(row("ApprovalCode").ToString, sent("ClientNote").ToString)
+        Finally
+            UI.Run(Sub() f.txtClientEmail.Text = "")
+            CardForm.Reset(f)
+        End Try
+    End Sub
+
+    ''' <summary>The tax invoice/receipt form opens for the last transaction (the invoice itself is job 11's of issue 11).</summary>
+    <Fact>
+    Public Sub InvoiceReceipt_OpensForTheTransaction()
+        Dim f As Global.GarbeRio.Form1 = Program.Main()
+        Try
+            Dim row As DataRow = Sale(f)
+            UI.Run(Sub() f.BeginInvoke(Sub() f.btn_InvoiceReciept.PerformClick()))
+            Assert.True(UI.WaitFor(Function() Application.OpenForms.OfType(Of Global.GarbeRio.frmAccountIT).Any(Function(x) x.Visible), 20), UI.LastMessages())
+            UI.Run(Sub()
+                       Dim a As Global.GarbeRio.frmAccountIT = Application.OpenForms.OfType(Of Global.GarbeRio.frmAccountIT).First
+                       Assert.Equal(row("TransID").ToString, a.txt_TransID.Text)
+                       Assert.Equal("55.00", a.txtTotalSum.Text)
+                       a.Close()
+                   End Sub)
+            Assert.True(UI.WaitFor(Function() f.Visible, 10))
+        Finally
+            CardForm.Reset(f)
+        End Try
+    End Sub
+End Class

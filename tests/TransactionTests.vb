@@ -1,5 +1,3 @@
-Imports System.Threading
-
 ''' <summary>Fills the EMV tab as a user does and reads what the gateway stand-in stored.</summary>
 Public Module CardForm
     Public Const Visa As String = "4580000000000000"

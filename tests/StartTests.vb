@@ -9,7 +9,7 @@ Public Class StartTests
                    Assert.Equal(1, f.cmbTerminalsList.Items.Count)
                    Assert.StartsWith("0882549013", f.cmbTerminalsList.Text)
                    Assert.Equal("0882549013", Global.GarbeRio.ZG_Module.TerminalNum)
-                   Assert.True(f.lblDemoWarning.Visible)
+                   Assert.True(f.DemoTimer.Enabled)
                End Sub)
     End Sub
 End Class

@@ -188,6 +188,8 @@ Partial Public Class Form1
             result = gWS.OBMENO_GetTransactionNotes(ZG_Module.TerminalNum, ZG_Module.TerminalPassword, LastID, mNote, cNote)
             If result = 0 And mNote <> "" Then
                 FixNotes(mNote, cNote)
+                txtMNote.Text = mNote
+                txtCNote.Text = cNote
                 SlipsTransID = LastID
                 Using swm As New StreamWriter(Work_Folder + "\mNote.txt", False, System.Text.Encoding.Default)
                     swm.WriteLine(mNote)
@@ -462,8 +464,8 @@ Partial Public Class Form1
             zMsg("בחירת תאריכים שגויה" & vbCrLf & _
                  "תאריך 'עד' לא יכול להיות קודם לתאריך 'מ'" & vbCrLf & _
                  "נא לבחור טווח תאריכים חוקי", "OK", "", Color.Red, Color.Yellow, True)
+            DateTimePicker2.Value = Today() ' first: a new 'from' date reloads the table
             DateTimePicker1.Value = Today()
-            DateTimePicker2.Value = Today()
             Exit Sub
         End If
         SetDB_AutoRefreshLabel()

@@ -385,8 +385,8 @@ Partial Public Class Form1
             DateTimePicker2.Enabled = True
             DateTimePicker2.Visible = True
 
-            DateTimePicker1.Value = Today
             DateTimePicker2.Value = Today
+            DateTimePicker1.Value = Today
         Else
             DateTimePicker1.Enabled = False
             DateTimePicker1.Visible = False
@@ -412,20 +412,21 @@ Partial Public Class Form1
 
         ' Presets fill the pickers even while they are hidden, so the range they hold always
         ' matches the chosen preset.
+        ' The 'to' date is set first: setting the 'from' date reloads the table (DateTimePicker1_ValueChanged).
         Select Case cmbDbMaxRecords.Text
             Case "היום"
-                DateTimePicker1.Value = Today
                 DateTimePicker2.Value = Today
+                DateTimePicker1.Value = Today
             Case "אתמול"
-                DateTimePicker1.Value = Today.AddDays(-1)
                 DateTimePicker2.Value = Today.AddDays(-1)
+                DateTimePicker1.Value = Today.AddDays(-1)
             Case "תחילת השבוע"
                 ' The week runs from BeginOfWeek(Today) through today.
+                DateTimePicker2.Value = Today
                 DateTimePicker1.Value = BeginOfWeek(Today)
-                DateTimePicker2.Value = Today
             Case "תחילת החודש"
-                DateTimePicker1.Value = BeginOfMonth(Today)
                 DateTimePicker2.Value = Today
+                DateTimePicker1.Value = BeginOfMonth(Today)
 
         End Select
     End Sub
@@ -659,7 +660,7 @@ Partial Public Class Form1
         lblWsURL.Text = gWS.Url
     End Sub
 
-    Private Sub DateTimePicker1_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub DateTimePicker1_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePicker1.ValueChanged
         If chkServerDbRefresh.Checked Then
             LoadServerDbTable()
         End If

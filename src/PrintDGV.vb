@@ -38,7 +38,8 @@ Public Class PrintDGV
     End Sub
 
     Private Sub PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs)
-        Dim b As Rectangle = e.MarginBounds
+        ' In points (margins from hundredths of an inch): Mono's printer places text in points whatever the page unit.
+        Dim b As Rectangle = Rectangle.Round(New RectangleF(e.MarginBounds.X * 0.72F, e.MarginBounds.Y * 0.72F, e.MarginBounds.Width * 0.72F, e.MarginBounds.Height * 0.72F))
         Dim RTL As Boolean = (m_dgv.RightToLeft = RightToLeft.Yes)
         Dim cols As New List(Of DataGridViewColumn)
         Dim widths As New List(Of Single)
@@ -47,6 +48,7 @@ Public Class PrintDGV
         Dim y As Single = b.Top
         Dim sf As New StringFormat(StringFormatFlags.NoWrap)
 
+        e.Graphics.PageUnit = GraphicsUnit.Point
         Using fTitle As New Font("Arial", 14, FontStyle.Bold), fHead As New Font("Arial", 8, FontStyle.Bold), fCell As New Font("Arial", 8)
             m_Page += 1
             sf.Trimming = StringTrimming.EllipsisCharacter

@@ -84,13 +84,16 @@ Public Class QueryForm
         If Trim(sqlQuery) = "where" Then sqlQuery = "" 'No criteria set = do not search
 
         ClearFields()
-        ' Hiding keeps the instance so the caller can still read sqlQuery.
+        ' Hiding keeps the instance so the caller can still read sqlQuery. DialogResult ends
+        ' ShowDialog (under Mono hiding alone leaves the main window disabled).
+        Me.DialogResult = DialogResult.OK
         Me.Hide()
     End Sub
 
     Private Sub btnCancel_Click(sender As System.Object, e As System.EventArgs) Handles btnCancel.Click
         sqlQuery = "" 'Mark no query
         ClearFields()
+        Me.DialogResult = DialogResult.Cancel
         Me.Hide()
     End Sub
 

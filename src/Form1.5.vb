@@ -464,8 +464,8 @@ Partial Public Class Form1
             zMsg("בחירת תאריכים שגויה" & vbCrLf & _
                  "תאריך 'עד' לא יכול להיות קודם לתאריך 'מ'" & vbCrLf & _
                  "נא לבחור טווח תאריכים חוקי", "OK", "", Color.Red, Color.Yellow, True)
+            DateTimePicker2.Value = Today() ' first: a new 'from' date reloads the table
             DateTimePicker1.Value = Today()
-            DateTimePicker2.Value = Today()
             Exit Sub
         End If
         SetDB_AutoRefreshLabel()

@@ -414,8 +414,9 @@ Partial Public Class Form1
             ret = CommandLineArgs(0).ToLower.Trim
             Priority_TerminalNum = ret.Replace("-terminalnum=", "")
 
-            Priority_InputFN = CommandLineArgs(2).ToLower.Trim
-            Priority_OutputFN = CommandLineArgs(3).ToLower.Trim
+            ' The file names keep their case (a case-sensitive file system finds no lowered name).
+            Priority_InputFN = CommandLineArgs(2).Trim
+            Priority_OutputFN = CommandLineArgs(3).Trim
 
             If Priority_TerminalNum = "" Or Priority_InputFN = "" Or Priority_OutputFN = "" Then
                 Return False
@@ -532,7 +533,7 @@ Partial Public Class Form1
                     Case "2"
                         cmbCreditType.SelectedIndex = 3
                     Case "3"
-                        cmbCreditType.SelectedIndex = 8
+                        cmbCreditType.SelectedIndex = 3
                     Case "4"
                         tFLG = True
                     Case "5"
@@ -777,6 +778,9 @@ Partial Public Class Form1
         If tFLG Then
             ' Encoding.Default writes in the machine's ANSI code page, not UTF-8. The same -901
             ' line goes to both answer files so the caller sees the failure in whichever it reads.
+            ' Outside the 5-argument AutoPOS form the names are not set yet.
+            If AutoPOS_AnswerFN = "" Then AutoPOS_AnswerFN = Work_Folder & "\" & "TransResult.txt"
+            If AutoPOS_AnswerFN_INTOT = "" Then AutoPOS_AnswerFN_INTOT = Work_Folder & "\" & "Int_OT.txt"
             Using sw As New StreamWriter(AutoPOS_AnswerFN, False, System.Text.Encoding.Default)
                 sw.WriteLine("-901: שגיאה בהעברת פרמטרים")
                 sw.Close()

@@ -135,6 +135,13 @@ Partial Public Class Form1
         Dim iRes As Integer = 0
 
         DoMachineID(0)
+        ' The arguments (terminal, sum, reference; -901 on an error) are read here, as LoadSystem
+        ' calls DosPOS before Form1_Load reads them.
+        If Not ChkCommandLineParameters() Then EndAppNow()
+        AutoPOS_Sum = txtEMV_TransSum.Text
+        AutoPOS_PrivRef = txtEMV_PrivRef.Text
+        ' The arguments carry no payments count: one payment (LoadAutoPOS also reads none as regular).
+        AutoPOS_Tashlumim = "1"
         ' Answer-file sequence: it is written empty before the dialog, then once more with either
         ' the user-exit code or the gateway reply. Afterwards the app always ends.
         DoAutoPOS_AnswerFile("", "", "")
@@ -507,8 +514,9 @@ Partial Public Class Form1
             sTemp = ""
         End If
 
-        ' DosPOS mode needs both the AutoPOS flag and a DosPOS.TXT file in AppPath.
-        If AutoPOS_Flg Then If File.Exists(AppPath & "\DosPOS.TXT") Then DosPOS_Flg = True
+        ' DosPOS mode needs both the AutoPOS arguments (the flag is not set before this) and a
+        ' DosPOS.TXT file in AppPath.
+        If CommandLineArgs.Count = 5 AndAlso CommandLineArgs(1).ToLower.Trim = "-autopos" Then If File.Exists(AppPath & "\DosPOS.TXT") Then DosPOS_Flg = True
 
         If PriorityFLG Or DosPOS_flg Then
             LoadPriorityINI()

@@ -530,6 +530,8 @@ Partial Public Class Form1
                     Return True
                 End If
             Else
+                ' The autopilot is carried by "P" (PriorityFLG, read above, is never set): its close answer.
+                If lblSystemType.Text = "P" Then DoPriorityIntOT(PriorityAbortReturnCode)
                 If lblSystemType.Text = "A" Then
 
                     EndAppNow()

@@ -32,6 +32,23 @@ Public Class CommandLineTests
         End Using
     End Sub
 
+    ''' <summary>Job 29: J2 (card check) answers with the card's token after the record, and keeps no slips.</summary>
+    <Fact>
+    Public Sub Autopilot_J2_AnswersWithToken()
+        Dim home As String = Caller.NewHome()
+        Dim inFN As String = Path.Combine(home, "in.txt")
+        Dim outFN As String = Path.Combine(home, "out.txt")
+        File.WriteAllText(inFN, "B4580000000000000T1230C0D011150Ja2I100XTOK1" & vbCrLf)
+        Using c As Caller = Caller.Start(home, "-terminalnum=" & Demo, "-autopilot", inFN, outFN)
+            Assert.True(c.AnswerMsg(), "no success message: " & c.Files())
+            Assert.True(c.Exited(), "still running")
+            Dim ans As String = File.ReadAllText(outFN).TrimEnd()
+            Assert.StartsWith("000", ans)
+            Assert.Matches("\^[0-9a-f]{16}$", ans)
+            Assert.False(File.Exists(Path.Combine(home, "mNote.txt")))
+        End Using
+    End Sub
+
     ''' <summary>Job 29: the cancel button answers 010, X up to character 119, then the reference.</summary>
     <Fact>
     Public Sub Autopilot_Cancel_Answers010()

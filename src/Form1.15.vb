@@ -565,10 +565,13 @@ Partial Public Class Form1
     End Sub
     Private Sub SetTabControl1(ByVal Show As Boolean, ByVal SysMsg As String)
         If Show Then
-            TabControl1.Left = 12
-            TabControl1.Top = 49
-            TabControl1.Width = 814
-            TabControl1.Height = 492
+            ' Designer units (AutoScaleDimensions 6 x 13), scaled as the form scaled its controls.
+            Dim sx As Single = CurrentAutoScaleDimensions.Width / 6
+            Dim sy As Single = CurrentAutoScaleDimensions.Height / 13
+            TabControl1.Left = 12 * sx
+            TabControl1.Top = 49 * sy
+            TabControl1.Width = 814 * sx
+            TabControl1.Height = 492 * sy
 
             TabControl1.BringToFront()
             TabControl1.Visible = True

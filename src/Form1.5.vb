@@ -121,13 +121,13 @@ Partial Public Class Form1
             chkEmvPrintDump.Enabled = False
             DemoTimer.Enabled = True
             lblDemoWarning.Visible = True
-            Me.Height = 670
+            Me.Height = 670 * CurrentAutoScaleDimensions.Height / 13
             btnSelfPayModule.Enabled = True
         Else ' real terminal
             btnEMV_CleanOldTokens.Enabled = True
             DemoTimer.Enabled = False
             lblDemoWarning.Visible = False
-            Me.Height = 610
+            Me.Height = 610 * CurrentAutoScaleDimensions.Height / 13
             btnSelfPayModule.Enabled = SelfPayModule
         End If
 

@@ -10,12 +10,13 @@ Module UPD_Module
     Private _ZipName As String = _SysName & ".zip"
     Private UpdaterExeFN As String = "Updater.exe"
     Public pNewVersionInfoFN As String = AppPath & "\_NewVersionInfo.txt"
-    Private UpdaterDownloadFN As String = "https://download.telnera.example/Updater/Updater.exe"
+    ' The update server's address is the setting UpdateServerURL (GarbeRio.exe.config).
+    Private UpdaterDownloadFN As String = My.Settings.UpdateServerURL & "Updater/Updater.exe"
 
     Public Sub ApplicationUpdate(ForceUPD As Boolean, QuietMode As Boolean)
         Dim msg As String = ""
         Dim Res As Boolean = False
-        UpdPath = "https://download.telnera.example/" & _SysName & "_LiveUPD"
+        UpdPath = My.Settings.UpdateServerURL & _SysName & "_LiveUPD"
         DownloadZipFileName = UpdPath & "/" & _SysName & ".zip"
 
         Res = Check4Update(ForceUPD, True)
@@ -116,7 +117,7 @@ Module UPD_Module
             If File.Exists("___" & fileName) Then File.Delete("___" & fileName)
             If File.Exists(AppUpdManifest) Then File.Delete(AppUpdManifest)
 
-            fStr = "https://download.telnera.example/" & AppName & "_LiveUPD"
+            fStr = My.Settings.UpdateServerURL & AppName & "_LiveUPD"
             UpdPath = fStr
 
             fStr = UpdPath & "/" & manifestFN
@@ -237,7 +238,7 @@ Module UPD_Module
         Dim updaterArgs As String = ""
         Dim UpdateInstallPath As String = ""
 
-        setupPath = "https://download.telnera.example/" & Application.ProductName & "_Setup"
+        setupPath = My.Settings.UpdateServerURL & Application.ProductName & "_Setup"
         zipFileName = Application.ProductName & "_setup.EXE"
         downloadPath = setupPath & "/" & zipFileName
         UpdateInstallPath = Application.StartupPath & "\UPD"

@@ -141,6 +141,15 @@ Namespace My
                 Return CType(Me("GarbeRio_EMV_wsOBMENO_OBMENO_WebService"),String)
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://download.telnera.example/")>  _
+        Public ReadOnly Property UpdateServerURL() As String
+            Get
+                Return CType(Me("UpdateServerURL"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 

@@ -302,18 +302,21 @@ Public Class SystemTests
 
     <Fact>
     Public Sub WhatsNew_ShownFromAboutAndAtFirstActivationUntilTurnedOff()
-        Dim rtf As Byte() = File.ReadAllBytes("WhatsNew.RTF")
+        ' The program reads WhatsNew.RTF from its working folder (README: src/WhatsNew.RTF beside the exe).
+        File.WriteAllText("WhatsNew.RTF", "{\rtf1\ansi\deff0{\fonttbl{\f0 Arial;}}\f0 Version notes\par}")
         Try
             UI.Run(Sub() f.TabControl1.SelectedTab = Page("About"))
             Children.Later(f, Sub() f.btn_Bridanex_WhatsNew.PerformClick())
             Dim w As Form_WhatsNew = Children.Open(Of Form_WhatsNew)()
             UI.Run(Sub()
                        Assert.Equal("מה חדש ?", w.lbl_Header.Text)
-                       Assert.NotEqual("", w.rtb_TextBox.Text.Trim())
+                       Assert.Equal("Version notes", w.rtb_TextBox.Text.Trim())
                        w.btn_Close.PerformClick()
                    End Sub)
+            Assert.True(UI.WaitFor(Function() Not w.Visible, 10))
             Assert.True(File.Exists("WhatsNew.RTF"))
-            ' First activation shows it too; "don't show again" removes the file.
+            ' The first activation shows it too; "don't show again" removes the file.
+            ZG_Module.SystemActivated = False
             Children.Later(f, Sub() Program.CallPrivate(f, "Form1_Activated", Nothing, EventArgs.Empty))
             w = Children.Open(Of Form_WhatsNew)()
             UI.Run(Sub()
@@ -324,7 +327,7 @@ Public Class SystemTests
             UI.Run(Sub() f.btn_Bridanex_WhatsNew.PerformClick())
             Assert.False(UI.Run(Function() Application.OpenForms.OfType(Of Form_WhatsNew).Any(Function(x) x.Visible)))
         Finally
-            File.WriteAllBytes("WhatsNew.RTF", rtf)
+            File.Delete("WhatsNew.RTF")
             UI.Run(Sub() f.TabControl1.SelectedTab = Page("EMV"))
         End Try
     End Sub

@@ -413,6 +413,10 @@ Public Class SystemChildRuns
         Dim f As Form1 = Program.Main()
         Dim q As FormQAQA = UI.Run(Function() Global.GarbeRio.My.MyProject.Forms.FormQAQA)
         Assert.True(UI.Run(Function() q.Visible))
+        ' An attached pin pad starts the tunnel (its stand-in keeps stunnel.pid while it runs).
+        Dim pid As String = Path.Combine(ZG_Module.AppPath, "stunnel", "stunnel.pid")
+        UI.Run(Sub() f.chkPinPadAttached.Checked = True)
+        Assert.True(Children.Until(Function() File.Exists(pid), 20), "tunnel not started")
         Reached()
         UI.Run(Sub() f.Close())
         Assert.Contains("סגירה ויציאה מהמערכת", UI.LastMessages())
@@ -420,6 +424,7 @@ Public Class SystemChildRuns
                    Assert.True(f.IsDisposed OrElse Not f.Visible)
                    Assert.False(q.Visible)
                End Sub)
+        Assert.False(File.Exists(pid), "tunnel left on")
     End Sub
 End Class
 

@@ -10,7 +10,7 @@ Public Class SystemTests
         Return f.TabControl1.TabPages(name)
     End Function
 
-    ''' <summary>Clears UI.Messages, runs a on the UI thread (its zMsg boxes answered with ans) and returns their texts.</summary>
+    ''' <summary>Runs a on the UI thread, its zMsg boxes answered with ans; returns their texts.</summary>
     Private Function Says(a As Action, Optional ans As DialogResult = DialogResult.OK) As String
         SyncLock UI.Messages
             UI.Messages.Clear()
@@ -364,7 +364,7 @@ Public Class SystemTests
     End Sub
 End Class
 
-''' <summary>Runs only inside a child test run started by Children.RunTest: what it does ends the program.</summary>
+''' <summary>Runs only in a child test run (Children.RunTest): it ends the program.</summary>
 Public Class ChildFactAttribute
     Inherits FactAttribute
     Public Sub New()
@@ -379,7 +379,7 @@ Public Class SystemChildRuns
         File.WriteAllText("reached", "")
     End Sub
 
-    ''' <summary>The test runner works in its own folder: the child's is its HOME (the key file lies there).</summary>
+    ''' <summary>The child works in its HOME (the runner moves to its own folder).</summary>
     Public Sub New()
         Directory.SetCurrentDirectory(Environment.GetEnvironmentVariable("HOME"))
     End Sub
@@ -428,7 +428,7 @@ Public Class SystemChildRuns
     End Sub
 End Class
 
-''' <summary>Child processes and the program's other windows, for the system tests.</summary>
+''' <summary>Child processes and the program's other windows.</summary>
 Public Module Children
     Public Class Result
         Public Output As String

@@ -353,6 +353,8 @@ Public Class SystemTests
     <Fact>
     Public Sub QAMode_ShowsServiceUrlFromQaFile()
         Dim url As String = File.ReadAllLines(Path.Combine(ZG_Module.AppPath, "QA.QA"))(0)
+        ' The start's own QA step again: another job may have closed the window the start opened.
+        Program.CallPrivate(f, "SetWorkingURL")
         UI.Run(Sub()
                    Assert.Equal(url, Module1.gWS.Url)
                    Assert.True(f.lblQA.Visible)

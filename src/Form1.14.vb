@@ -358,7 +358,14 @@ ExtendedClientsProceed:
             Call ShowWaitForm(False, "")
 
             If (iRet = 0) Then
-
+                ' The pad's report, its picture and the day of this transmit (FLEX_isNeed2Transmit reads it at close).
+                Using sw As New StreamWriter(FN_Dump, False, System.Text.Encoding.Default)
+                    sw.WriteLine(CardNumber.Replace(vbLf, vbCrLf))
+                End Using
+                Using sw As New StreamWriter(FN_LastTransmitDate, False, System.Text.Encoding.Default)
+                    sw.WriteLine(Format(Now, "yyyy-MM-dd"))
+                End Using
+                SaveText2JPG(CardNumber, FN_Picture)
             Else
 
                 zMsg("עידכון פרמטרים למסופון נכשל" & vbCrLf &

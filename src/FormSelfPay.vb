@@ -46,7 +46,9 @@ Public Class FormSelfPay
 
         If txtTerminalNum.Text = "" Or txtPassword.Text = "" Then Exit Sub
 
-        If txtTerminalNum.Text.StartsWith("0") Then
+        If gWS.Url = Dev_WS_URL Then
+            ' The program's own QA/dev address (QA.QA) stays in force.
+        ElseIf txtTerminalNum.Text.StartsWith("0") Then
             gWS.Url = TEST_WS_URL
         Else
             gWS.Url = PCI_WS_URL
@@ -685,6 +687,8 @@ Public Class FormSelfPay
                         ErrTXT = ErrTXT & xlWS.Cells(r, c).Value.ToString.Trim & ","
                     Next
                     Arr = ErrTXT.Split(",")
+                    ' Mono's Rows.Add refuses values beyond the columns (the line's last comma gives one); .NET drops them.
+                    If Arr.Length > dgv_MultiSelfPay.Columns.Count Then ReDim Preserve Arr(dgv_MultiSelfPay.Columns.Count - 1)
                     dgv_MultiSelfPay.Rows.Add(Arr)
                 Next
 

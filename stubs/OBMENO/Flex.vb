@@ -7,6 +7,8 @@ Imports System.Globalization
 Partial Public Class Service
 
     Private Const FlexTestPAN As String = "4580000000000000"
+    ' The FLEX server the simulated pin pads are set to (Form1.16 CheckFLEX_ServerName expects this name).
+    Private Const FlexServerName As String = "Telnera"
 
     Public Function OBMENO_mFlex_Pair(ByVal TELNERA_TerminalNumber As String, ByVal TELNERA_TerminalPassword As String, ByVal TerminalID As String, ByVal PosName As String, ByRef RetStr As String) As Integer
         If Db.Terminal(TELNERA_TerminalNumber, TELNERA_TerminalPassword) Is Nothing Then
@@ -73,7 +75,7 @@ Partial Public Class Service
         Status = code.ToString
         StatusMessage = RetStr
         If f Is Nothing Then Return code
-        ServerName = "127.0.0.1"
+        ServerName = FlexServerName
         ReturnJSON = "{""ServerName"":""" & ServerName & """}"
         Return 0
     End Function

@@ -17,7 +17,8 @@ Public Class FlexInfo
 
     End Sub
 
-    Private Sub FlexInfo_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
+    ' Mono raises no Activated for a shown dialog; Shown is its first display.
+    Private Sub FlexInfo_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated, MyBase.Shown
         ' Activated fires each time the form regains focus; the flag limits the automatic load to
         ' the first activation, after the form is visible.
         If _Loaded = True Then Exit Sub

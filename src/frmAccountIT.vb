@@ -85,7 +85,8 @@ Public Class frmAccountIT
     End Function
 
     '================================================================================================
-    Private Sub frmAccountIT_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
+    ' Mono raises no Activated for a shown dialog; Shown is its first display.
+    Private Sub frmAccountIT_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated, MyBase.Shown
         ' Load only shows the wait panel. The server lists are fetched here, once the form is on
         ' screen, and only while a list is still empty.
         Me.Refresh()

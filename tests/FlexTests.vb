@@ -155,7 +155,6 @@ Public Class FlexTests
 
             ' FLEX inquiry: the pad's server and the terminal it is bound to.
             Dim info As Global.GarbeRio.FlexInfo = OpenForm(Of Global.GarbeRio.FlexInfo)(f, Sub() Service(f).btn_FlexInquiry.PerformClick())
-            Activated(info)
             Assert.True(UI.WaitFor(Function() info.lbl_Server.Text = "Telnera" AndAlso info.lbl_SHVA_TerminalNum.Text = TERMINAL, 20))
             UI.Run(Sub() info.Close())
         Finally

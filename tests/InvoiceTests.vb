@@ -24,7 +24,6 @@ Public Class InvoiceTests
                                                                                                                 f.TabControl1.SelectedTab = f.TransResults
                                                                                                                 f.btn_InvoiceReciept.PerformClick()
                                                                                                             End Sub)
-        Activated(inv)
         Assert.True(UI.WaitFor(Function() Not inv.pnlWait.Visible AndAlso inv.cmb_ItemsList.Items.Count > 0, 30), "lists not loaded: " & UI.LastMessages())
         Return inv
     End Function

@@ -102,6 +102,7 @@ Public Class FlexTests
                    f.RadioEMV_Regular.Checked = True
                    f.chkFlexSimple.Checked = False
                    f.chkFlexPinPad.Checked = False
+                   f.chkFlexPinPad.Enabled = True
                    f.TabControl1.SelectedTab = f.EMV
                    For Each x As Form In Application.OpenForms.Cast(Of Form)().Where(Function(o) o IsNot f AndAlso o.Visible AndAlso TypeOf o IsNot Global.GarbeRio.FormQAQA).ToList()
                        x.Close()
@@ -116,6 +117,9 @@ Public Class FlexTests
             UI.Run(Sub() f.chkFlexPinPad.Checked = True) ' Settings: the FLEX pin pad
             Pair(f)
             Assert.Equal(TERMINAL, File.ReadAllLines(WorkFile("PairedFlex.DAT"))(0).Trim(ChrW(&HFEFF)))
+            ClearMessages()
+            Program.CallPrivate(f, "CheckFLEX_ServerName") ' the start's check of the pad's server
+            Assert.True(UI.Run(Function() f.chkFlexPinPad.Checked AndAlso f.chkFlexPinPad.Enabled), UI.LastMessages())
 
             ' The pin pad route from the EMV tab, with the reminder to close the pad's service.
             Activated(f)
@@ -164,7 +168,7 @@ Public Class FlexTests
     End Sub
 
     <Fact>
-    Public Sub Flex_PairingRefusesUnknownTerminalEmptyPosNameAndWrongCode()
+    Public Sub Flex_PairingRefusesUnknownTerminalEmptyPosNameAndWrongCode_UnpairedPadIsTurnedOff()
         Dim f As Global.GarbeRio.Form1 = Program.Main()
         Try
             UI.Run(Sub() f.chkFlexPinPad.Checked = True)
@@ -196,6 +200,11 @@ Public Class FlexTests
             Assert.False(File.Exists(WorkFile("PairedFlex.DAT")))
             Assert.Equal(0L, CLng(Sql("select Paired from flex where TerminalID='78'").Rows(0)(0)))
             CloseAndReturn(dlg, f)
+            ' An unpaired pad's server is not the FLEX server: the pad is turned off.
+            ClearMessages()
+            Program.CallPrivate(f, "CheckFLEX_ServerName")
+            Assert.Contains("נתוני שרת במסופון לא תואמים לנדרש", UI.LastMessages())
+            Assert.False(UI.Run(Function() f.chkFlexPinPad.Checked OrElse f.chkFlexPinPad.Enabled))
         Finally
             Restore(f)
         End Try

@@ -317,6 +317,7 @@ Public Class SystemTests
             Assert.True(File.Exists("WhatsNew.RTF"))
             ' The first activation shows it too; "don't show again" removes the file.
             ZG_Module.SystemActivated = False
+            UI.Run(Sub() f.chkNoWhatsNew.Checked = True)
             Children.Later(f, Sub() Program.CallPrivate(f, "Form1_Activated", Nothing, EventArgs.Empty))
             w = Children.Open(Of Form_WhatsNew)()
             UI.Run(Sub()

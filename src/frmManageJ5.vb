@@ -349,6 +349,8 @@ Public Class frmManageJ5
 
         Token = txt_Token.Text
         msg = ""
+        ' Each call gets its own ID, as elsewhere in the program (a reused ID is refused as a duplicate).
+        TransID = Local_GenerateGUID(True)
 
         RetCode = gWS.OBMENO_AshEMV_CNP_Transaction(lbl_TerminalNum.Text, lbl_Password.Text, TransID, ActionType, Token, ExpDate, txt_AuthSum.Text,
                                            txt_CVV2.Text, txt_ID.Text, txt_ApprovalCode.Text,
@@ -533,8 +535,9 @@ Public Class frmManageJ5
         lbl_J5FileName.Text = fName
         lbl_J5RowsCounter.Text = 0
 
-        ' An empty file is treated the same as a missing one.
-        If File.Exists(fName) AndAlso (FileLen(fName) > 0) Then
+        ' An empty file is treated the same as a missing one, also when it holds only the byte-order
+        ' mark that Encoding.Default writes under Mono (UTF-8).
+        If File.Exists(fName) AndAlso (FileLen(fName) > Encoding.Default.GetPreamble().Length) Then
             Dim reader As New StreamReader(fName, System.Text.Encoding.Default, True)
             Do While reader.Peek() <> -1
                 s = reader.ReadLine()
@@ -548,8 +551,11 @@ Public Class frmManageJ5
 
             lbl_J5RowsCounter.Text = dgv_J5Trans.Rows.Count
             dgv_J5Trans.FirstDisplayedScrollingRowIndex = 0
-            ' Selecting the first row raises SelectionChanged, which fills the detail fields.
+            ' Selecting the first row raises SelectionChanged, which fills the detail fields. Under
+            ' Mono it does not fire here, so the current cell is set and the fields filled here.
             dgv_J5Trans.Rows(0).Selected = True
+            dgv_J5Trans.CurrentCell = dgv_J5Trans.Rows(0).Cells(0)
+            Call LoadRowsData()
 
             SetGridColumnsWidth()
         Else
@@ -860,6 +866,7 @@ Public Class frmManageJ5
 
             ' The approval UID is prefixed here. With UID "A1" the value becomes "7,A1".
             J5Amount = "7," & TranUID
+            TransID = Local_GenerateGUID(True)
 
             ' This is the same service call as the hold request in Button12. Here it uses
             ' ActionType 0, an empty CVV2 (CVV2 is never stored) and the stored UID inside

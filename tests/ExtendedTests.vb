@@ -29,11 +29,29 @@ Public Module ExtendedSteps
         UI.Run(Sub() f.BeginInvoke(click))
         Dim found As T = Nothing
         Assert.True(UI.WaitFor(Function()
+                                   CloseMsgBoxes()
                                    found = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
                                    Return found IsNot Nothing
                                End Function, 30), GetType(T).Name & " did not open: " & UI.LastMessages())
+        ' Its Load may still show a MsgBox.
+        UI.WaitFor(Function()
+                       CloseMsgBoxes()
+                       Return False
+                   End Function, 2)
         Return found
     End Function
+
+    ''' <summary>Answers the plain MsgBox boxes (Mono's MessageBoxForm) with OK, keeping their texts.</summary>
+    Public Sub CloseMsgBoxes()
+        For Each m As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If m.GetType().Name = "MessageBoxForm" AndAlso m.Visible Then
+                SyncLock UI.Messages
+                    UI.Messages.Add(CStr(m.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(m)))
+                End SyncLock
+                m.DialogResult = DialogResult.OK
+            End If
+        Next
+    End Sub
 
     Public Sub ClearMessages()
         SyncLock UI.Messages
@@ -158,6 +176,138 @@ Public Class TokenTests
             Program.CallPrivate(f, "btnTokenKillALL_Click", Nothing, EventArgs.Empty)
             Assert.Equal(0, Sql("select * from tokens").Rows.Count)
         Finally
+            BackToEmv(f)
+        End Try
+    End Sub
+End Class
+
+''' <summary>Job 22: J5 holds (frmManageJ5): token, hold, save, reload, full number, capture, release.</summary>
+Public Class J5Tests
+    Private ReadOnly J5File As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "My GarbeRio", "GarbeRio_J5_Trans.CSV")
+
+    Private Function OpenJ5(f As Global.GarbeRio.Form1) As Global.GarbeRio.frmManageJ5
+        UI.Run(Sub() f.TabControl1.SelectedTab = f.Service)
+        Return OpenForm(Of Global.GarbeRio.frmManageJ5)(f, Sub() f.btn_ManageJ5.PerformClick())
+    End Function
+
+    Private Sub CloseJ5(f As Global.GarbeRio.Form1, j As Global.GarbeRio.frmManageJ5)
+        UI.Answer = DialogResult.OK
+        Program.CallPrivate(j, "CancelChanges")
+        UI.Run(Sub() j.Button1.PerformClick())
+        Assert.True(UI.WaitFor(Function() Not j.Visible AndAlso f.Visible), "J5 still open: " & UI.LastMessages())
+        BackToEmv(f)
+    End Sub
+
+    ''' <summary>New row: token, hold, save. Returns the messages seen.</summary>
+    Private Function NewHold(j As Global.GarbeRio.frmManageJ5, name As String, pan As String, expiry As String) As String
+        ClearMessages()
+        UI.Run(Sub()
+                   j.Button9.PerformClick()
+                   j.txt_FullName.Text = name
+                   j.txt_PAN.Text = pan
+                   j.txt_Expiry.Text = expiry
+                   j.txt_CVV2.Text = "123"
+                   j.txt_Phone.Text = "0501234567"
+                   j.txt_Email.Text = "a@b.example"
+                   j.txt_AuthSum.Text = "150"
+                   j.Button11.PerformClick()
+                   j.Button12.PerformClick()
+                   If j.Button8.Visible AndAlso j.Button8.Enabled Then j.Button8.PerformClick()
+               End Sub)
+        Return UI.LastMessages()
+    End Function
+
+    <Fact>
+    Public Sub J5_HoldSaveReloadCaptureRelease()
+        Dim f As Global.GarbeRio.Form1 = Program.Main()
+        File.Delete(J5File)
+        Dim j As Global.GarbeRio.frmManageJ5 = OpenJ5(f)
+        Try
+            Assert.Contains("אישור התקבל בהצלחה", NewHold(j, "Israel Cohen", "4580458045804580", "1230"))
+            Assert.Contains("אישור התקבל בהצלחה", NewHold(j, "Dana Levi", "4111111111111111", "1229"))
+            Dim lines As String() = File.ReadAllLines(J5File)
+            Assert.Equal(2, lines.Length)
+            Dim c As String() = lines(0).Split(","c)
+            Assert.Equal({"Israel Cohen", "4580"}, c.Take(2).ToArray())
+            Assert.StartsWith("^", c(2))
+            Assert.Equal("150.00", c(7))
+            Assert.Equal(1, Sql("select * from transactions where ExtraInfo='" & c(9) & "' and J_Prm=5").Rows.Count)
+
+            ' Reload: the first row fills the details; in edit mode the full number comes back.
+            UI.Run(Sub()
+                       j.Button4.PerformClick()
+                       j.Button6.PerformClick()
+                       j.Button2.PerformClick()
+                   End Sub)
+            Assert.Equal("Israel Cohen", UI.Run(Function() j.txt_FullName.Text))
+            Assert.Equal(c(2), UI.Run(Function() j.txt_Token.Text))
+            Assert.Equal("4580458045804580", UI.Run(Function() j.txt_PAN.Text))
+            UI.Run(Sub() j.Button10.PerformClick())
+
+            ' Capture the first row, release the second: each row and its token go.
+            ClearMessages()
+            UI.Run(Sub() j.Button15.PerformClick())
+            Assert.Contains("פעולת החיוב עברה בהצלחה", UI.LastMessages())
+            Assert.Single(File.ReadAllLines(J5File))
+            Assert.Equal(0, Sql("select * from tokens where Token='" & c(2) & "'").Rows.Count)
+            ' The release empties the file; its reload then says the list is empty (a MsgBox).
+            ClearMessages()
+            UI.Run(Sub() j.BeginInvoke(Sub() j.Button16.PerformClick()))
+            Assert.True(UI.WaitFor(Function()
+                                       CloseMsgBoxes()
+                                       Return UI.LastMessages().Contains("קובץ עסקאות מאושרות לא נמצא")
+                                   End Function, 20), UI.LastMessages())
+            Assert.True(UI.WaitFor(Function() UI.LastMessages().Contains("שורת העסקה נמחקה בהצלחה")))
+            Assert.Contains("פעולת שחרור האובליגו עברה בהצלחה", UI.LastMessages())
+            Assert.Empty(File.ReadAllLines(J5File))
+            Assert.Equal(0, Sql("select * from tokens where PAN='4111111111111111'").Rows.Count)
+        Finally
+            CloseJ5(f, j)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J5_MistakesAndLicenceGate()
+        Dim f As Global.GarbeRio.Form1 = Program.Main()
+        File.Delete(J5File)
+        Dim j As Global.GarbeRio.frmManageJ5 = OpenJ5(f)
+        Try
+            Assert.Contains("קובץ עסקאות מאושרות לא נמצא", UI.LastMessages())
+            ' A missing phone: no token is asked for.
+            UI.Run(Sub()
+                       j.Button9.PerformClick()
+                       j.txt_FullName.Text = "Israel Cohen"
+                       j.txt_PAN.Text = "4580458045804580"
+                       j.txt_Expiry.Text = "1230"
+                       j.txt_CVV2.Text = "123"
+                       j.txt_Email.Text = "a@b.example"
+                       j.txt_AuthSum.Text = "150"
+                       j.Button11.PerformClick()
+                   End Sub)
+            Assert.Equal("", UI.Run(Function() j.txt_Token.Text))
+            ClearMessages()
+            UI.Run(Sub() j.Button8.PerformClick())
+            Assert.Contains("יש ליצר טוקן", UI.LastMessages())
+            UI.Run(Sub() j.Button10.PerformClick())
+            ' An expired card: the hold is refused and the new token deleted; nothing is saved.
+            Dim m As String = NewHold(j, "Israel Cohen", "4580458045804580", "0120")
+            Assert.Contains("פעולת האישור נכשלה", m)
+            Assert.Contains("טוקן נמחק בהצלחה", m)
+            Assert.False(File.Exists(J5File))
+            Assert.Equal(0, Sql("select * from tokens where PAN='4580458045804580'").Rows.Count)
+        Finally
+            CloseJ5(f, j)
+        End Try
+        ' Outside the demo terminal the form needs the extended licence (ExtendedClients).
+        Dim tn As String = Global.GarbeRio.ZG_Module.TerminalNum
+        Try
+            Global.GarbeRio.ZG_Module.TerminalNum = "1234567"
+            UI.Run(Sub() f.TabControl1.SelectedTab = f.Service)
+            ClearMessages()
+            UI.Run(Sub() f.btn_ManageJ5.PerformClick())
+            Assert.Contains("דרוש רישיון נפרד", UI.LastMessages())
+        Finally
+            Global.GarbeRio.ZG_Module.TerminalNum = tn
             BackToEmv(f)
         End Try
     End Sub

@@ -514,7 +514,7 @@ Partial Public Class Form1
             End Using
 
             File.Delete(FileTransID_FN)
-            File.Delete((Work_Folder & "\" & TerminalNum & "_LastInputFile.txt"))
+            File.Delete((Work_Folder & "\" & TerminalNum & "_LastInputFile.old"))
 
             ShowLastHokRunResults()
 

@@ -478,6 +478,8 @@ AfterCheck:
             ' afterwards. Its text is already held in ANS_Text.
             LastReadLineF = txtExternalFile.Text & ".OLD"
             If File.Exists(LastReadLineF) Then File.Delete(LastReadLineF)
+            ' Kept for 'resume' (btn_ReloadFileTransResults), as the loop upload keeps it.
+            File.Copy(txtExternalFile.Text, Work_Folder & "\" & TerminalNum & "_LastInputFile.old", True)
             File.Move(txtExternalFile.Text, LastReadLineF)
 
             ITEMS = ANS_Text.Split(vbCr)
@@ -788,7 +790,7 @@ AfterCheck:
                 '--------------------------------------------------------------
                 ' clean up
                 File.Delete(AccountIT_TransID_File)
-                File.Delete(Work_Folder & "\" & TerminalNum & "_LastInputFile.txt")
+                File.Delete(Work_Folder & "\" & TerminalNum & "_LastInputFile.old")
 
                 ShowLastHokRunResults()
             End If

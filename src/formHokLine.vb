@@ -62,6 +62,7 @@ Public Class formHokLine
 
         'now write the file replacing its content
         Using wr As New System.IO.StreamWriter(lblFileName.Text, False, System.Text.Encoding.Default)
+            wr.NewLine = vbCrLf ' the lines are read back split on CR (Mono's own NewLine is LF)
             For intFileLineNumber = 0 To aryTmpReadFromFile.Length - 1
                 ' Every empty line is dropped, not only the cleared one, so the lines after it
                 ' move up by one.
@@ -97,6 +98,7 @@ Public Class formHokLine
 
         'now write the file replacing its content
         Using wr As New System.IO.StreamWriter(lblFileName.Text, False, System.Text.Encoding.Default)
+            wr.NewLine = vbCrLf ' the lines are read back split on CR (Mono's own NewLine is LF)
             For intFileLineNumber = 0 To aryTmpReadFromFile.Length - 1
                 If intFileLineNumber = CInt(lblLineNumber.Text) - 1 Then
                     aryTmpLine = aryTmpReadFromFile(intFileLineNumber).Split(",")
@@ -111,10 +113,11 @@ Public Class formHokLine
                         aryTmpLine(2) = strTmp
                         aryTmpLine(19) = txtPrivRef.Text
                     Else
-                        strTmp = Mid(txtExpiry.Text, 3, 2) & Mid(txtExpiry.Text, 1, 2)
-                        aryTmpLine(1) = strTmp
+                        ' The older layout holds the expiry as MMYY (column 1) and the private
+                        ' reference in column 4, where the grid reads them.
+                        aryTmpLine(1) = txtExpiry.Text
                         aryTmpLine(2) = CStr(CDbl(txtTransSum.Text))
-                        aryTmpLine(3) = txtPrivRef.Text
+                        aryTmpLine(4) = txtPrivRef.Text
                     End If
                     strTmp = ""
                     For ix = 0 To aryTmpLine.Length - 1

@@ -53,6 +53,28 @@ Public Module ExtendedSteps
         Next
     End Sub
 
+    ''' <summary>Starts a click that opens an OpenFileDialog and picks the file in it, as a user types its name.</summary>
+    Public Sub PickFile(f As Form, click As Action, fileName As String)
+        UI.Run(Sub() f.BeginInvoke(click))
+        Dim dlg As Form = Nothing
+        Assert.True(UI.WaitFor(Function()
+                                   dlg = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Visible AndAlso x.GetType().FullName.Contains("CommonDialog"))
+                                   Return dlg IsNot Nothing
+                               End Function, 20), "no file dialog: " & UI.Run(Function() String.Join(",", Application.OpenForms.Cast(Of Form).Select(Function(x) x.GetType().FullName & ":" & x.Visible))))
+        UI.Run(Sub()
+                   Dim all As New List(Of Control)
+                   Dim walk As Action(Of Control) = Sub(c)
+                                                        all.Add(c)
+                                                        For Each k As Control In c.Controls
+                                                            walk(k)
+                                                        Next
+                                                    End Sub
+                   walk(dlg)
+                   all.OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
+                   all.OfType(Of Button).First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
+               End Sub)
+    End Sub
+
     Public Sub ClearMessages()
         SyncLock UI.Messages
             UI.Messages.Clear()
@@ -308,6 +330,161 @@ Public Class J5Tests
             Assert.Contains("דרוש רישיון נפרד", UI.LastMessages())
         Finally
             Global.GarbeRio.ZG_Module.TerminalNum = tn
+            BackToEmv(f)
+        End Try
+    End Sub
+End Class
+
+''' <summary>Job 24: the multi-transaction file: load, edit a line, send (loop and HOK), results, retry file.</summary>
+Public Class MultiFileTests
+    Private ReadOnly Dir As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "files24")
+
+    Private Function MakeReq(name As String, ParamArray lines As String()) As String
+        Directory.CreateDirectory(Dir)
+        Dim fn As String = Path.Combine(Dir, name)
+        File.WriteAllText(fn, String.Join(vbCrLf, lines) & vbCrLf)
+        Return fn
+    End Function
+
+    Private Function Load(f As Global.GarbeRio.Form1, fn As String) As Integer
+        ShowExtended(f, f.TabTransFile)
+        PickFile(f, Sub() f.btnExternalFileLoader.PerformClick(), fn)
+        Assert.True(UI.WaitFor(Function() f.txtExternalFile.Text = fn AndAlso f.DGV_EMV_HokLlines.Rows.Count > 0), UI.LastMessages())
+        Return UI.Run(Function() f.DGV_EMV_HokLlines.Rows.Count)
+    End Function
+
+    Private Function Send(f As Global.GarbeRio.Form1, hok As Boolean) As Global.GarbeRio.MultiTransResultsForm
+        ClearMessages()
+        UI.Run(Sub()
+                   If hok Then f.radioExecuteHOK.Checked = True Else f.radioExecuteLoop.Checked = True
+                   f.chkEMV_HokRelease.Checked = True
+               End Sub)
+        Return OpenForm(Of Global.GarbeRio.MultiTransResultsForm)(f, Sub() f.btnExternalFile.PerformClick())
+    End Function
+
+    Private Sub CloseResults(f As Global.GarbeRio.Form1, r As Global.GarbeRio.MultiTransResultsForm)
+        UI.Run(Sub() r.btnClose.PerformClick())
+        Assert.True(UI.WaitFor(Function() Not r.Visible AndAlso f.TabControl1.Visible))
+    End Sub
+
+    <Fact>
+    Public Sub MultiFile_LoopSendResultsAndRetryFile()
+        Dim f As Global.GarbeRio.Form1 = Program.Main()
+        Dim fn As String = MakeReq("loop.REQ", "4580458045804580,1230,100,,REF1", "4580000000000001,1230,50,,REF2")
+        Try
+            Assert.Equal(2, Load(f, fn))
+            Assert.True(UI.Run(Function() f.lblHokStructure.Text.Contains("ישן") AndAlso f.radioExecuteLoop.Checked))
+            Dim r As Global.GarbeRio.MultiTransResultsForm = Send(f, False)
+            Assert.Contains("קובץ החיובים הועבר לשרת בהצלחה", UI.LastMessages())
+            Assert.Contains("1 עסקאות מוצלחות", UI.LastMessages())
+            Dim okLines As String() = UI.Run(Function() r.lbOK.Items.Cast(Of Object).Select(Function(x) x.ToString).ToArray())
+            Dim failLines As String() = UI.Run(Function() r.lbFAIL.Items.Cast(Of Object).Select(Function(x) x.ToString).ToArray())
+            Assert.Contains(okLines, Function(l) l.StartsWith("000") AndAlso l.Contains("100") AndAlso l.EndsWith("REF1"))
+            Assert.Contains(failLines, Function(l) l.StartsWith("039") AndAlso l.EndsWith("REF2"))
+            CloseResults(f, r)
+            ' The failed line is offered again as a retry file beside the input.
+            Assert.Equal("4580000000000001,1230,50,,REF2" & vbCrLf, File.ReadAllText(Path.Combine(Dir, "loop__$__Retry__$__.REQ")))
+            Assert.False(File.Exists(Path.Combine(Environment.GetEnvironmentVariable("HOME"), "My GarbeRio", "FileTransID.dat")))
+            Assert.Equal(1, Sql("select * from files where Kind='TXT' and Acked=1 and Request like '%REF2%'").Rows.Count)
+        Finally
+            BackToEmv(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MultiFile_HokModeSendsZipAndShowsResults()
+        Dim f As Global.GarbeRio.Form1 = Program.Main()
+        Dim fn As String = MakeReq("hok.REQ", "4580458045804580,1230,70,,H1", "4111111111111111,0120,30,,H2")
+        Try
+            Load(f, fn)
+            Dim r As Global.GarbeRio.MultiTransResultsForm = Send(f, True)
+            Assert.Contains("1 עסקאות נכשלו", UI.LastMessages())
+            Assert.Contains(UI.Run(Function() r.lbOK.Items.Cast(Of Object).Select(Function(x) x.ToString).ToArray()), Function(l) l.StartsWith("000") AndAlso l.Contains("70.00"))
+            CloseResults(f, r)
+            Assert.Equal(1, Sql("select * from files where Kind='HOK' and Acked=1 and Request like '%H2%'").Rows.Count)
+            Assert.True(File.Exists(fn & ".OLD"))
+        Finally
+            BackToEmv(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MultiFile_InterruptedRunIsResumed()
+        Dim f As Global.GarbeRio.Form1 = Program.Main()
+        Dim pending As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "My GarbeRio", "FileTransID.dat")
+        Dim copy As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "My GarbeRio", "0882549013_LastInputFile.old")
+        Try
+            Load(f, MakeReq("resume.REQ", "4580458045804580,1230,40,,R1", "4111111111111111,1230,20,,R2"))
+            ' The upload only, as when the program stops while waiting for the answers.
+            UI.Run(Sub() f.radioExecuteLoop.Checked = True)
+            Assert.True(CBool(Program.CallPrivate(f, "DoExternalFile_LOOP_Upload2WS")))
+            Assert.True(File.Exists(pending) AndAlso File.Exists(copy))
+            ' Coming back to the tab: keep the pending run (answer "no" to cancelling it).
+            UI.Answer = DialogResult.Cancel
+            UI.Run(Sub() f.TabControl1.SelectedTab = f.EMV)
+            ShowExtended(f, f.TabTransFile)
+            UI.Answer = DialogResult.OK
+            Assert.True(File.Exists(pending))
+            ClearMessages()
+            Dim r As Global.GarbeRio.MultiTransResultsForm = OpenForm(Of Global.GarbeRio.MultiTransResultsForm)(f, Sub() f.btn_ReloadFileTransResults.PerformClick())
+            Assert.Contains("2 עסקאות מוצלחות", UI.LastMessages())
+            Assert.Contains(UI.Run(Function() r.lbOK.Items.Cast(Of Object).Select(Function(x) x.ToString).ToArray()), Function(l) l.Contains("40") AndAlso l.EndsWith("R1"))
+            CloseResults(f, r)
+            Assert.False(File.Exists(pending) OrElse File.Exists(copy))
+            ' Nothing pending now.
+            ClearMessages()
+            Program.CallPrivate(f, "btn_ReloadFileTransResults_Click", Nothing, EventArgs.Empty)
+            Assert.Contains("המערכת לא במצב המתנה", UI.LastMessages())
+        Finally
+            BackToEmv(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MultiFile_EditLineAndItsMistakes()
+        Dim f As Global.GarbeRio.Form1 = Program.Main()
+        Dim fn As String = MakeReq("edit.REQ", "4580458045804580,1230,100,,REF1", "4580000000000001,1230,50,,REF2")
+        Try
+            Load(f, fn)
+            For Each row As Integer In {1, 0}
+                UI.Run(Sub() f.DGV_EMV_HokLlines.CurrentCell = f.DGV_EMV_HokLlines.Rows(row).Cells(0))
+                Dim h As Global.GarbeRio.formHokLine = OpenForm(Of Global.GarbeRio.formHokLine)(f, Sub() Program.CallPrivate(f, "DGV_EMV_HokLlines_DoubleClick", f.DGV_EMV_HokLlines, EventArgs.Empty))
+                Assert.Equal("1230", UI.Run(Function() h.txtExpiry.Text))
+                ' An expiry in the past is refused: the form stays open.
+                UI.Run(Sub()
+                           h.btnEdit.PerformClick()
+                           h.txtExpiry.Text = "0120"
+                           h.btnSave.PerformClick()
+                       End Sub)
+                Assert.True(UI.Run(Function() h.Visible))
+                UI.Run(Sub()
+                           h.txtExpiry.Text = "1229"
+                           h.txtTransSum.Text = "60"
+                           h.txtPrivRef.Text = "NEW" & row
+                           h.btnSave.PerformClick()
+                       End Sub)
+                Assert.True(UI.WaitFor(Function() Not h.Visible AndAlso Not h.Modal))
+            Next
+            ' The old layout keeps MMYY and the reference in its own column; lines stay CRLF.
+            Dim lines As String() = File.ReadAllText(fn).Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
+            Assert.Equal({"4580458045804580,1229,60,,NEW0", "4580000000000001,1229,60,,NEW1"}, lines.Select(Function(l) l.TrimStart(ChrW(&HFEFF))).ToArray())
+            ' Three lines are over the demo quota; with no way chosen nothing is sent.
+            Load(f, MakeReq("three.REQ", "4580458045804580,1230,1,,A", "4580458045804580,1230,2,,B", "4580458045804580,1230,3,,C"))
+            ClearMessages()
+            UI.Run(Sub()
+                       f.chkEMV_HokRelease.Checked = True
+                       f.btnExternalFile.PerformClick()
+                   End Sub)
+            Assert.Contains("מערכת העברת קבצים מחייבת רשיון מורחב", UI.LastMessages())
+            Load(f, MakeReq("two.REQ", "4580458045804580,1230,1,,A", "4580458045804580,1230,2,,B"))
+            ClearMessages()
+            UI.Run(Sub()
+                       f.radioExecuteLoop.Checked = False
+                       f.chkEMV_HokRelease.Checked = True
+                       f.btnExternalFile.PerformClick()
+                   End Sub)
+            Assert.Contains("בחר תחילה איך לבצע", UI.LastMessages())
+        Finally
             BackToEmv(f)
         End Try
     End Sub

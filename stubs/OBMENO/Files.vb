@@ -32,7 +32,7 @@ Partial Public Class Service
                 If e Is Nothing Then Return Db.E_BADPARAM
                 Using ms As New MemoryStream()
                     e.Extract(ms)
-                    text = Encoding.UTF8.GetString(ms.ToArray())
+                    text = Encoding.UTF8.GetString(ms.ToArray()).TrimStart(ChrW(&HFEFF)) ' a text file may open with a byte-order mark
                 End Using
             End Using
         Catch ex As Exception

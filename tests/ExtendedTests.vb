@@ -489,3 +489,78 @@ Public Class MultiFileTests
         End Try
     End Sub
 End Class
+
+''' <summary>Job 23: standing order setup (HOK_Init) into a new or an existing 20-field HOK file.</summary>
+Public Class HokSetupTests
+    Private Function AddLine(f As Global.GarbeRio.Form1, pan As String, expiry As String, sum As String, ref As String) As String
+        ClearMessages()
+        UI.Run(Sub()
+                   f.txtCardNumJ5.Text = pan
+                   f.txtExpiryJ5.Text = expiry
+                   f.txtCvv2J5.Text = "123"
+                   f.txtTransSumJ5.Text = sum
+                   f.txtPrivRefJ5.Text = ref
+                   f.btnDoitJ5.PerformClick()
+               End Sub)
+        Return UI.LastMessages()
+    End Function
+
+    <Fact>
+    Public Sub Hok_NewFileThenExistingFileThenSent()
+        Dim f As Global.GarbeRio.Form1 = Program.Main()
+        ShowExtended(f, f.TabJ5)
+        Try
+            UI.Run(Sub() f.btnNewHokFile.PerformClick())
+            ' The file the open file/folder buttons name (they start explorer or the file's program).
+            Dim fn As String = UI.Run(Function() f.lblWorkFolder.Text & "/" & f.lblFileName.Text)
+            Assert.Matches("NewHOK_0882549013_\d{8}_\d{6}\.REQ$", fn)
+            Assert.Contains("הפעולה בוצעה בהצלחה", AddLine(f, "4580458045804580", "1230", "12.5", "P1"))
+            Dim c As String() = File.ReadAllLines(fn)(0).TrimStart(ChrW(&HFEFF)).Split(","c)
+            Assert.Equal(20, c.Length)
+            Assert.Equal(c(0), Sql("select Token from tokens where PAN='4580458045804580'").Rows(0)(0).ToString)
+            Assert.Equal({"12.50", "3012", "376"}, c.Skip(1).Take(3).ToArray())
+            Assert.Equal("P1", c(19))
+            Assert.NotEqual("", c(8))
+
+            ' The same file as an existing one: one more line.
+            UI.Run(Sub() f.btnCleanJ5.PerformClick())
+            PickFile(f, Sub() f.btnExistingHokFile.PerformClick(), fn)
+            Assert.True(UI.WaitFor(Function() f.lblHokLinesInFile.Text = "1" AndAlso f.panelHOKinit.Enabled))
+            Assert.Contains("הפעולה בוצעה בהצלחה", AddLine(f, "4111111111111111", "1229", "30", "P2"))
+            Assert.Equal("2", UI.Run(Function() f.lblHokLinesInFile.Text))
+
+            ' The new layout goes in HOK mode only; both lines are charged.
+            ShowExtended(f, f.TabTransFile)
+            PickFile(f, Sub() f.btnExternalFileLoader.PerformClick(), fn)
+            Assert.True(UI.WaitFor(Function() f.DGV_EMV_HokLlines.Rows.Count = 2))
+            Assert.True(UI.Run(Function() f.lblHokStructure.Text.Contains("חדש") AndAlso f.radioExecuteHOK.Checked AndAlso Not f.radioExecuteHOK.Enabled))
+            Assert.Equal("1230", UI.Run(Function() f.DGV_EMV_HokLlines.Rows(0).Cells(2).Value.ToString))
+            ClearMessages()
+            UI.Run(Sub() f.chkEMV_HokRelease.Checked = True)
+            Dim r As Global.GarbeRio.MultiTransResultsForm = OpenForm(Of Global.GarbeRio.MultiTransResultsForm)(f, Sub() f.btnExternalFile.PerformClick())
+            Assert.Contains("2 עסקאות מוצלחות", UI.LastMessages())
+            UI.Run(Sub() r.btnClose.PerformClick())
+            Assert.True(UI.WaitFor(Function() Not r.Visible))
+        Finally
+            BackToEmv(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Hok_MistakesAddNoLine()
+        Dim f As Global.GarbeRio.Form1 = Program.Main()
+        ShowExtended(f, f.TabJ5)
+        Try
+            UI.Run(Sub() f.btnNewHokFile.PerformClick())
+            Dim fn As String = UI.Run(Function() f.lblWorkFolder.Text & "/" & f.lblFileName.Text)
+            ' A short card number and a past expiry stop before the gateway; a bad check digit there.
+            Assert.Equal("", AddLine(f, "4580", "1230", "10", "X"))
+            Assert.Equal("", AddLine(f, "4580458045804580", "0120", "10", "X"))
+            Assert.Contains("הפעולה נכשלה", AddLine(f, "4580000000000001", "1230", "10", "X"))
+            Assert.False(File.Exists(fn))
+        Finally
+            UI.Run(Sub() f.btnCleanJ5.PerformClick())
+            BackToEmv(f)
+        End Try
+    End Sub
+End Class

@@ -708,7 +708,8 @@ Public Class frmExternalfileGrid
                         value = workSheet.Cells(Row, Col).Value
                         msg = msg & value & ","
                     Next
-                    inLine = msg.Split(",")
+                    ' The loop's last comma is dropped: Mono refuses more values than the grid has columns.
+                    inLine = msg.Substring(0, msg.Length - 1).Split(",")
                     dgv_FixedClients.Rows.Add(inLine)
                 Next
             End Using

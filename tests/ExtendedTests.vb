@@ -564,3 +564,111 @@ Public Class HokSetupTests
         End Try
     End Sub
 End Class
+
+''' <summary>Job 25: fixed clients (encrypted card data), a charge file matched to them, its .REQ, Excel out and in.</summary>
+Public Class ExternalFileTests
+    Private ReadOnly Work As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "My GarbeRio")
+
+    Private Sub NewClient(g As Global.GarbeRio.frmExternalfileGrid, acc As String, name As String, pan As String)
+        UI.Run(Sub()
+                   g.Button9.PerformClick()
+                   g.txt_AccountNum.Text = acc
+                   g.txt_FullName.Text = name
+                   g.txt_PAN.Text = pan
+                   g.txt_Expiry.Text = "1230"
+                   g.txt_CVV2.Text = "123"
+                   g.txt_ID.Text = "000000018"
+                   g.txt_Phone.Text = "0501234567"
+                   g.txt_Email.Text = "a@b.example"
+                   g.Button8.PerformClick()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub External_ClientsChargeFileReqAndExcel()
+        Dim f As Global.GarbeRio.Form1 = Program.Main()
+        Dim dat As String = Path.Combine(Work, "GarbeRio_Fixed_Clients.CSV.DAT")
+        File.Delete(dat)
+        File.Delete(dat & ".XLSX")
+        UI.Run(Sub() f.TabControl1.SelectedTab = f.Service)
+        Dim g As Global.GarbeRio.frmExternalfileGrid = OpenForm(Of Global.GarbeRio.frmExternalfileGrid)(f, Sub() f.btn_ShowExternalTransFile.PerformClick())
+        Try
+            Assert.Contains("קובץ נתוני לקוחות לא נמצא", UI.LastMessages())
+            ' No clients yet: a charge file is refused.
+            ClearMessages()
+            UI.Run(Sub() g.Button2.PerformClick())
+            Assert.Contains("יש להקים לקוחות קודם", UI.LastMessages())
+
+            UI.Run(Sub() g.TabControl1.SelectTab("FixedClients"))
+            NewClient(g, "1001", "Israel Cohen", "4580458045804580")
+            NewClient(g, "1002", "Dana Levi", "4111111111111111")
+            ' A second client with the same account, and one without a card number, are not added.
+            ClearMessages()
+            NewClient(g, "1001", "Someone", "4580000000000000")
+            Assert.Contains("מספר חשבון זה כבר קיים", UI.LastMessages())
+            UI.Run(Sub() g.Button10.PerformClick())
+            NewClient(g, "1003", "No Card", "")
+            UI.Run(Sub() g.Button10.PerformClick())
+            Assert.Equal("2", UI.Run(Function() g.lbl_FixedClientsNum.Text))
+            ' Card number and CVV2 are kept encrypted in the file, shown plain in the grid.
+            Dim text As String = File.ReadAllText(dat)
+            Assert.Contains("1001,Israel Cohen,", text)
+            Assert.DoesNotContain("4580458045804580", text)
+            Assert.Equal("4580458045804580", UI.Run(Function() g.dgv_FixedClients("PAN", 0).Value.ToString))
+
+            ' Excel out, a row deleted, Excel in: the grid comes back from the file.
+            ClearMessages()
+            Program.CallPrivate(g, "picExport2XL_Click", Nothing, EventArgs.Empty)
+            Assert.Contains("הקובץ יוצא ונשמר בהצלחה", UI.LastMessages())
+            Assert.Equal(AscW("P"c), File.ReadAllBytes(dat & ".XLSX")(0))
+            UI.Run(Sub() g.Button7.PerformClick())
+            Program.CallPrivate(g, "picImportFromXL_Click", Nothing, EventArgs.Empty)
+            Assert.Equal("2", UI.Run(Function() g.lbl_FixedClientsNum.Text))
+            Assert.Equal("4111111111111111", UI.Run(Function() g.dgv_FixedClients("PAN", 1).Value.ToString))
+
+            ' A charge file: date, terminal, account, sum; account 9999 is unknown.
+            Dim dir As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "files25")
+            Directory.CreateDirectory(dir)
+            Dim csv As String = Path.Combine(dir, "charges.csv")
+            File.WriteAllText(csv, "20240101,0882549013,1001,100" & vbCrLf & "20240101,0882549013,1002,50" & vbCrLf & "20240101,0882549013,9999,10" & vbCrLf)
+            UI.Run(Sub() g.TabControl1.SelectTab("ChargeFile"))
+            PickFile(g, Sub() g.Button2.PerformClick(), csv)
+            Assert.True(UI.WaitFor(Function() g.lbl_InputRecords.Text = "3"))
+            ClearMessages()
+            UI.Run(Sub() g.BeginInvoke(Sub() g.Button14.PerformClick()))
+            Assert.True(UI.WaitFor(Function()
+                                       CloseMsgBoxes()
+                                       Return UI.LastMessages().Contains("9999")
+                                   End Function, 10), UI.LastMessages())
+            Assert.Contains("אינו תואם למספר הרשומות", UI.LastMessages())
+            UI.Run(Sub() g.Button13.PerformClick())
+            Assert.Equal({"4580458045804580,1230,100,,1001:Israel Cohen,,123,000000018", "4111111111111111,1230,50,,1002:Dana Levi,,123,000000018"},
+                         File.ReadAllLines(csv & ".REQ").Select(Function(l) l.TrimStart(ChrW(&HFEFF))).ToArray())
+            Assert.True(File.Exists(csv & ".OLD"))
+
+            ' A right click on a client fills the charge screen and closes the form.
+            UI.Run(Sub() g.TabControl1.SelectTab("FixedClients"))
+            UI.Run(Sub() g.BeginInvoke(Sub() Program.CallPrivate(g, "dgv_FixedClients_MouseDown", g.dgv_FixedClients, New DataGridViewCellMouseEventArgs(0, 0, 1, 1, New MouseEventArgs(MouseButtons.Right, 1, 1, 1, 0)))))
+            Assert.True(UI.WaitFor(Function() Not g.Visible AndAlso f.Visible))
+            Assert.Equal("4580458045804580", UI.Run(Function() f.txtEMV_PAN.Text))
+            Assert.Equal("1001 - Israel Cohen", UI.Run(Function() f.txtEMV_PrivRef.Text))
+
+            ' A retry file is refreshed from the clients' current card data when it is loaded.
+            Dim retry As String = Path.Combine(dir, "charges__$__Retry__$__.REQ")
+            File.WriteAllText(retry, "4580000000000000,0125,100,,1001:Israel Cohen" & vbCrLf)
+            ShowExtended(f, f.TabTransFile)
+            ClearMessages()
+            PickFile(f, Sub() f.btnExternalFileLoader.PerformClick(), retry)
+            Assert.True(UI.WaitFor(Function() f.DGV_EMV_HokLlines.Rows.Count = 1))
+            Assert.Contains("קובץ חיובים עודכן מטבלת לקוחות", UI.LastMessages())
+            Assert.Equal("4580458045804580,1230,100,,1001:Israel Cohen" & vbCrLf, File.ReadAllText(retry).TrimStart(ChrW(&HFEFF)))
+        Finally
+            If UI.Run(Function() g.Visible) Then
+                UI.Run(Sub() g.Button1.PerformClick())
+                UI.WaitFor(Function() Not g.Visible AndAlso f.Visible)
+            End If
+            Program.CallPrivate(f, "EMV_ResetFields")
+            BackToEmv(f)
+        End Try
+    End Sub
+End Class

@@ -672,3 +672,59 @@ Public Class ExternalFileTests
         End Try
     End Sub
 End Class
+
+''' <summary>Job 26: the customer card (debug mode's customers tab): token and J5 approval.</summary>
+Public Class CustomerCardTests
+    <Fact>
+    Public Sub Customer_TokenAndJ5Approval()
+        Dim f As Global.GarbeRio.Form1 = Program.Main()
+        ' Without AppPath\Debug.DBG the customers tab is not there; the card opens from its New button.
+        Assert.False(UI.Run(Function() f.TabControl2.TabPages.ContainsKey("TabClients")))
+        Dim c As Global.GarbeRio.frmCustomerCard = OpenForm(Of Global.GarbeRio.frmCustomerCard)(f, Sub() Program.CallPrivate(f, "btnNew_Click", Nothing, EventArgs.Empty))
+        Try
+            Assert.False(UI.Run(Function() f.Visible))
+            Dim tok As String = UI.Run(Function()
+                                           c.KtxtPAN.Text = "4580458045804580"
+                                           c.btnToken.PerformClick()
+                                           Return c.KtxtPAN.Text
+                                       End Function)
+            Assert.StartsWith("^", tok)
+            Assert.Equal("4580458045804580", UI.Run(Function()
+                                                        c.btnPAN.PerformClick()
+                                                        Return c.KtxtPAN.Text
+                                                    End Function))
+            ' No expiry: no approval is asked for.
+            UI.Run(Sub()
+                       c.KtxtExpiry.Text = ""
+                       c.btnJ5.PerformClick()
+                   End Sub)
+            Assert.Equal(0, Sql("select * from transactions where J_Prm=5 and TransSUM=0").Rows.Count)
+            Dim code As String = UI.Run(Function()
+                                            c.KtxtPAN.Text = tok
+                                            c.KtxtExpiry.Text = "1230"
+                                            c.btnJ5.PerformClick()
+                                            Return c.KtxtApprovalCode.Text
+                                        End Function)
+            Assert.Matches("^\d{7}$", code)
+            Assert.Equal(1, Sql("select * from transactions where J_Prm=5 and ApprovalCode='" & code & "'").Rows.Count)
+            ' A card number with a wrong check digit: the token is refused.
+            ClearMessages()
+            UI.Run(Sub()
+                       c.KtxtPAN.Enabled = True
+                       c.KtxtPAN.Text = "4580000000000001"
+                       c.BeginInvoke(Sub() c.btnToken.PerformClick())
+                   End Sub)
+            Assert.True(UI.WaitFor(Function()
+                                       CloseMsgBoxes()
+                                       Return UI.LastMessages().Contains("ספרת ביקורת")
+                                   End Function, 10), UI.LastMessages())
+        Finally
+            UI.Run(Sub() c.BeginInvoke(Sub() c.btnCancel.PerformClick()))
+            UI.WaitFor(Function()
+                           CloseMsgBoxes()
+                           Return Not c.Visible AndAlso f.Visible
+                       End Function, 10)
+            BackToEmv(f)
+        End Try
+    End Sub
+End Class

@@ -2,14 +2,6 @@ Imports System.IO
 
 ''' <summary>Shared steps of the Extended tab's tests (jobs 21-26).</summary>
 Public Module ExtendedSteps
-    ''' <summary>Runs SQL on the gateway stand-in through the program's own client (_ZG_ODQ).</summary>
-    Public Function Sql(q As String) As DataTable
-        Dim ds As New DataSet
-        Dim n As Long = 0
-        Dim err As String = ""
-        Assert.Equal(0, Global.GarbeRio.Module1.gWS._ZG_ODQ("", "", "{" & q & "}", ds, n, err))
-        Return ds.Tables("Table")
-    End Function
 
     ''' <summary>Selects the Extended tab and one of its pages.</summary>
     Public Sub ShowExtended(f As Global.GarbeRio.Form1, page As TabPage)
@@ -25,7 +17,7 @@ Public Module ExtendedSteps
     End Sub
 
     ''' <summary>Clicks a button of the main window and waits for one more form of type T.</summary>
-    Public Function OpenForm(Of T As Form)(f As Form, click As Action) As T
+    Public Function OpenFormAnsweringMsgBoxes(Of T As Form)(f As Form, click As Action) As T
         UI.Run(Sub() f.BeginInvoke(click))
         Dim found As T = Nothing
         Assert.True(UI.WaitFor(Function()
@@ -75,11 +67,6 @@ Public Module ExtendedSteps
                End Sub)
     End Sub
 
-    Public Sub ClearMessages()
-        SyncLock UI.Messages
-            UI.Messages.Clear()
-        End SyncLock
-    End Sub
 End Module
 
 ''' <summary>Job 21: tokens on the Extended tab, and the cleaning of old tokens.</summary>
@@ -182,7 +169,7 @@ Public Class TokenTests
 
             ' Clean old tokens: the button is off on the demo terminal; the form behind it.
             Assert.False(UI.Run(Function() f.btnEMV_CleanOldTokens.Enabled))
-            Dim c As Global.GarbeRio.frmCleanOldTokens = OpenForm(Of Global.GarbeRio.frmCleanOldTokens)(f, Sub() Program.CallPrivate(f, "btnEMV_CleanOldTokens_Click", Nothing, EventArgs.Empty))
+            Dim c As Global.GarbeRio.frmCleanOldTokens = OpenFormAnsweringMsgBoxes(Of Global.GarbeRio.frmCleanOldTokens)(f, Sub() Program.CallPrivate(f, "btnEMV_CleanOldTokens_Click", Nothing, EventArgs.Empty))
             Assert.True(UI.WaitFor(Function() c.lblUsedTokens.Text = "2"))
             ClearMessages()
             UI.Run(Sub() c.btnOK.PerformClick())
@@ -209,7 +196,7 @@ Public Class J5Tests
 
     Private Function OpenJ5(f As Global.GarbeRio.Form1) As Global.GarbeRio.frmManageJ5
         UI.Run(Sub() f.TabControl1.SelectedTab = f.Service)
-        Return OpenForm(Of Global.GarbeRio.frmManageJ5)(f, Sub() f.btn_ManageJ5.PerformClick())
+        Return OpenFormAnsweringMsgBoxes(Of Global.GarbeRio.frmManageJ5)(f, Sub() f.btn_ManageJ5.PerformClick())
     End Function
 
     Private Sub CloseJ5(f As Global.GarbeRio.Form1, j As Global.GarbeRio.frmManageJ5)
@@ -359,7 +346,7 @@ Public Class MultiFileTests
                    If hok Then f.radioExecuteHOK.Checked = True Else f.radioExecuteLoop.Checked = True
                    f.chkEMV_HokRelease.Checked = True
                End Sub)
-        Return OpenForm(Of Global.GarbeRio.MultiTransResultsForm)(f, Sub() f.btnExternalFile.PerformClick())
+        Return OpenFormAnsweringMsgBoxes(Of Global.GarbeRio.MultiTransResultsForm)(f, Sub() f.btnExternalFile.PerformClick())
     End Function
 
     Private Sub CloseResults(f As Global.GarbeRio.Form1, r As Global.GarbeRio.MultiTransResultsForm)
@@ -426,7 +413,7 @@ Public Class MultiFileTests
             UI.Answer = DialogResult.OK
             Assert.True(File.Exists(pending))
             ClearMessages()
-            Dim r As Global.GarbeRio.MultiTransResultsForm = OpenForm(Of Global.GarbeRio.MultiTransResultsForm)(f, Sub() f.btn_ReloadFileTransResults.PerformClick())
+            Dim r As Global.GarbeRio.MultiTransResultsForm = OpenFormAnsweringMsgBoxes(Of Global.GarbeRio.MultiTransResultsForm)(f, Sub() f.btn_ReloadFileTransResults.PerformClick())
             Assert.Contains("2 עסקאות מוצלחות", UI.LastMessages())
             Assert.Contains(UI.Run(Function() r.lbOK.Items.Cast(Of Object).Select(Function(x) x.ToString).ToArray()), Function(l) l.Contains("40") AndAlso l.EndsWith("R1"))
             CloseResults(f, r)
@@ -448,7 +435,7 @@ Public Class MultiFileTests
             Load(f, fn)
             For Each row As Integer In {1, 0}
                 UI.Run(Sub() f.DGV_EMV_HokLlines.CurrentCell = f.DGV_EMV_HokLlines.Rows(row).Cells(0))
-                Dim h As Global.GarbeRio.formHokLine = OpenForm(Of Global.GarbeRio.formHokLine)(f, Sub() Program.CallPrivate(f, "DGV_EMV_HokLlines_DoubleClick", f.DGV_EMV_HokLlines, EventArgs.Empty))
+                Dim h As Global.GarbeRio.formHokLine = OpenFormAnsweringMsgBoxes(Of Global.GarbeRio.formHokLine)(f, Sub() Program.CallPrivate(f, "DGV_EMV_HokLlines_DoubleClick", f.DGV_EMV_HokLlines, EventArgs.Empty))
                 Assert.Equal("1230", UI.Run(Function() h.txtExpiry.Text))
                 ' An expiry in the past is refused: the form stays open.
                 UI.Run(Sub()
@@ -537,7 +524,7 @@ Public Class HokSetupTests
             Assert.Equal("1230", UI.Run(Function() f.DGV_EMV_HokLlines.Rows(0).Cells(2).Value.ToString))
             ClearMessages()
             UI.Run(Sub() f.chkEMV_HokRelease.Checked = True)
-            Dim r As Global.GarbeRio.MultiTransResultsForm = OpenForm(Of Global.GarbeRio.MultiTransResultsForm)(f, Sub() f.btnExternalFile.PerformClick())
+            Dim r As Global.GarbeRio.MultiTransResultsForm = OpenFormAnsweringMsgBoxes(Of Global.GarbeRio.MultiTransResultsForm)(f, Sub() f.btnExternalFile.PerformClick())
             Assert.Contains("2 עסקאות מוצלחות", UI.LastMessages())
             UI.Run(Sub() r.btnClose.PerformClick())
             Assert.True(UI.WaitFor(Function() Not r.Visible))
@@ -591,7 +578,7 @@ Public Class ExternalFileTests
         File.Delete(dat)
         File.Delete(dat & ".XLSX")
         UI.Run(Sub() f.TabControl1.SelectedTab = f.Service)
-        Dim g As Global.GarbeRio.frmExternalfileGrid = OpenForm(Of Global.GarbeRio.frmExternalfileGrid)(f, Sub() f.btn_ShowExternalTransFile.PerformClick())
+        Dim g As Global.GarbeRio.frmExternalfileGrid = OpenFormAnsweringMsgBoxes(Of Global.GarbeRio.frmExternalfileGrid)(f, Sub() f.btn_ShowExternalTransFile.PerformClick())
         Try
             Assert.Contains("קובץ נתוני לקוחות לא נמצא", UI.LastMessages())
             ' No clients yet: a charge file is refused.
@@ -680,7 +667,7 @@ Public Class CustomerCardTests
         Dim f As Global.GarbeRio.Form1 = Program.Main()
         ' Without AppPath\Debug.DBG the customers tab is not there; the card opens from its New button.
         Assert.False(UI.Run(Function() f.TabControl2.TabPages.ContainsKey("TabClients")))
-        Dim c As Global.GarbeRio.frmCustomerCard = OpenForm(Of Global.GarbeRio.frmCustomerCard)(f, Sub() Program.CallPrivate(f, "btnNew_Click", Nothing, EventArgs.Empty))
+        Dim c As Global.GarbeRio.frmCustomerCard = OpenFormAnsweringMsgBoxes(Of Global.GarbeRio.frmCustomerCard)(f, Sub() Program.CallPrivate(f, "btnNew_Click", Nothing, EventArgs.Empty))
         Try
             Assert.False(UI.Run(Function() f.Visible))
             Dim tok As String = UI.Run(Function()

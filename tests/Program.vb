@@ -34,4 +34,24 @@ Public Module Program
     Public Function CallPrivate(target As Object, name As String, ParamArray args() As Object) As Object
         Return UI.Run(Function() target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(target, args))
     End Function
+
+    ''' <summary>Runs SQL on the gateway stand-in through the program's own client (_ZG_ODQ).</summary>
+    Public Function Sql(q As String) As DataTable
+        Dim ds As New DataSet
+        Dim n As Long = 0
+        Dim err As String = ""
+        Assert.Equal(0, Global.GarbeRio.Module1.gWS._ZG_ODQ("", "", "{" & q & "}", ds, n, err))
+        Return ds.Tables("Table")
+    End Function
+
+    ''' <summary>Starts a click that opens a modal form of type T and returns that form.</summary>
+    Public Function OpenForm(Of T As Form)(owner As Form, click As Action) As T
+        UI.Run(Sub() owner.BeginInvoke(click))
+        Dim found As T = Nothing
+        Assert.True(UI.WaitFor(Function()
+                                   found = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
+                                   Return found IsNot Nothing
+                               End Function, 30), GetType(T).Name & " did not open: " & UI.LastMessages() & " / " & UI.Run(Function() String.Join(",", Application.OpenForms.Cast(Of Form)().Select(Function(x) x.GetType().Name & ":" & x.Visible))))
+        Return found
+    End Function
 End Module

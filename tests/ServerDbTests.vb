@@ -45,11 +45,6 @@ Public Module ServerDbSteps
         Return UI.Run(Function() CStr(f.DataGridView2.CurrentRow.Cells(col).Value))
     End Function
 
-    Public Sub Clear()
-        SyncLock UI.Messages
-            UI.Messages.Clear()
-        End SyncLock
-    End Sub
 
     Public Sub Done(f As Form1)
         UI.Answer = DialogResult.OK
@@ -72,13 +67,13 @@ Public Class ServerDbTests
             Assert.Equal(12.5, CDbl(Cell(f, "TransSUM")))
 
             ' Presets fill the pickers; the "from" date reloads: yesterday does not list today's charge.
-            Clear()
+            ClearMessages()
             UI.Run(Sub() f.cmbDbMaxRecords.SelectedItem = "אתמול")
             Assert.False(SelectRow(f, id))
             ' An empty table has nothing to sum.
             UI.Run(Sub() f.btnCalcSums.PerformClick())
             Assert.Contains("לא נמצאו רשומות לסיכום", UI.LastMessages())
-            Clear()
+            ClearMessages()
             UI.Run(Sub() f.cmbDbMaxRecords.SelectedItem = "היום")
             Assert.True(SelectRow(f, id))
             Assert.Equal("", UI.LastMessages())
@@ -103,7 +98,7 @@ Public Class ServerDbTests
                        q.btnOK.PerformClick()
                    End Sub)
             Assert.True(UI.WaitFor(Function() f.lblRecCounter.Text = "1" AndAlso f.Enabled AndAlso Not q.Visible, 10), "filter: " & UI.Run(Function() f.lblRecCounter.Text))
-            Clear()
+            ClearMessages()
             UI.Run(Sub() f.btnCalcSums.PerformClick())
             Assert.Contains("חיוב: 1 עסקאות - 12.50", UI.LastMessages())
             UI.Run(Sub() f.chkFilterDBG.Checked = False)
@@ -127,7 +122,7 @@ Public Class ServerDbTests
             UI.Run(Sub() f.btnExportServerTable2XL.PerformClick())
             Assert.False(File.Exists(xl))
             UI.Answer = DialogResult.OK
-            Clear()
+            ClearMessages()
             UI.Run(Sub() f.btnExportServerTable2XL.PerformClick())
             Assert.Contains("הקובץ יוצא ונשמר בהצלחה", UI.LastMessages())
             Using p As New OfficeOpenXml.ExcelPackage(New FileInfo(xl))
@@ -140,14 +135,14 @@ Public Class ServerDbTests
 
             ' Printing is enabled by the settings' printer option; a printer that is not there is reported.
             UI.Run(Sub() f.chkUsePrinters.Checked = True)
-            Clear()
+            ClearMessages()
             UI.Run(Sub()
                        f.txtSelectedReportPrinter.Text = "NoSuchPrinter"
                        f.btnPrintServerTable.PerformClick()
                    End Sub)
             Assert.Contains("תקלה בהדפסת הדוח", UI.LastMessages())
             If PrinterSettings.InstalledPrinters.Count > 0 Then
-                Clear()
+                ClearMessages()
                 UI.Run(Sub()
                            f.txtSelectedReportPrinter.Text = PrinterSettings.InstalledPrinters(0)
                            f.btnPrintServerTable.PerformClick()
@@ -185,14 +180,14 @@ Public Class ServerDbTests
             UI.Run(Sub() f.btnCancelTransaction.PerformClick())
             Assert.Equal("מאושרת", Cell(f, "Status"))
             UI.Answer = DialogResult.OK
-            Clear()
+            ClearMessages()
             UI.Run(Sub() f.btnCancelTransaction.PerformClick())
             Assert.Contains("העסקה המבוקשת סומנה כמבוטלת", UI.LastMessages())
             Assert.True(SelectRow(f, id))
             Assert.Equal("מבוטלת", Cell(f, "Status"))
             Assert.False(UI.Run(Function() f.btnCancelTransaction.Enabled OrElse f.btnRetrieveSlip.Enabled))
             ' The cancel code itself refuses a cancelled row.
-            Clear()
+            ClearMessages()
             Program.CallPrivate(f, "btnCancelTransaction_Click", Nothing, EventArgs.Empty)
             Assert.Contains("לא ניתן לבטל עסקה מבוטלת", UI.LastMessages())
         Finally
@@ -209,7 +204,7 @@ Public Class ServerDbTests
         Try
             ' The demo terminal transmits only in debug mode (AppPath\Debug.DBG): enabled here as that mode does.
             Assert.False(UI.Run(Function() f.btnSelfTransmit.Enabled))
-            Clear()
+            ClearMessages()
             UI.Run(Sub()
                        f.TabControl1.SelectedTab = f.Service
                        f.btnSelfTransmit.Enabled = True

@@ -66,4 +66,10 @@ Public Module UI
             Return String.Join(" | ", Messages)
         End SyncLock
     End Function
+
+    Public Sub ClearMessages()
+        SyncLock Messages
+            Messages.Clear()
+        End SyncLock
+    End Sub
 End Module

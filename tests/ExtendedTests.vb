@@ -129,10 +129,10 @@ Public Class TokenTests
                    End Sub)
             Assert.Contains("ספרת ביקורת", UI.LastMessages())
             Assert.Equal("", UI.Run(Function() f.txtToken.Text))
-            ' Delete by a card that has no token.
+            ' Delete by a card that has no token (one no other test uses).
             ClearMessages()
             UI.Run(Sub()
-                       f.KtxtCardNumToken.Text = "4580000000000000"
+                       f.KtxtCardNumToken.Text = "4580000000000059"
                        f.btnTokenDelByPAN.PerformClick()
                    End Sub)
             Assert.Contains("האסימון לא נמצא", UI.LastMessages())

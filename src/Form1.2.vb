@@ -383,6 +383,9 @@ Partial Public Class Form1
 
         lblSystemType.Text = "N"
         ErrFLG = False
+        ' The AutoPOS answer files, for the -901 answer of any mode and for DoAutoPOS_AnswerFile.
+        AutoPOS_AnswerFN = Work_Folder & "\" & "TransResult.txt"
+        AutoPOS_AnswerFN_INTOT = Work_Folder & "\" & "Int_OT.txt"
 
         ' No arguments means a normal interactive start, which counts as success.
         If CommandLineArgs.Count = 0 Then Return True
@@ -778,9 +781,6 @@ Partial Public Class Form1
         If tFLG Then
             ' Encoding.Default writes in the machine's ANSI code page, not UTF-8. The same -901
             ' line goes to both answer files so the caller sees the failure in whichever it reads.
-            ' Outside the 5-argument AutoPOS form the names are not set yet.
-            If AutoPOS_AnswerFN = "" Then AutoPOS_AnswerFN = Work_Folder & "\" & "TransResult.txt"
-            If AutoPOS_AnswerFN_INTOT = "" Then AutoPOS_AnswerFN_INTOT = Work_Folder & "\" & "Int_OT.txt"
             Using sw As New StreamWriter(AutoPOS_AnswerFN, False, System.Text.Encoding.Default)
                 sw.WriteLine("-901: שגיאה בהעברת פרמטרים")
                 sw.Close()
@@ -809,9 +809,6 @@ Partial Public Class Form1
         Dim IntOT As String = ""
 
         Try
-            If AutoPOS_AnswerFN = "" Then AutoPOS_AnswerFN = Work_Folder & "\" & "TransResult.txt"
-            If AutoPOS_AnswerFN_INTOT = "" Then AutoPOS_AnswerFN_INTOT = Work_Folder & "\" & "Int_OT.txt"
-
             IntOT = ans
             If ans.TrimStart.StartsWith("<") Then IntOT = AshEMV_IntOT_2_OLD_IntOT(TerminalNum, "", ans)
 

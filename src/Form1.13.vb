@@ -12,7 +12,7 @@ Partial Public Class Form1
         Dim dRet As String = ""
         Dim DumpFN As String = ""
         Dim DumpLine As String = ""
-        Dim LastTRMID As String = TerminalNum
+        Dim LastTRMID As String = ""
 
         If Not CheckInternetConnection() Then
             zMsg("נראה כי אין חיבור לרשת האינטרנט" & vbCrLf &
@@ -29,8 +29,9 @@ Partial Public Class Form1
                 ChkRealTerminal(TerminalNum)
                 LastTRMID = REAL_TerminalNum
             End If
-            ' The terminal's folder, as btnSelfTransmit writes it (a virtual terminal's real one). The
-            ' folder must already exist or StreamWriter throws.
+            ' For a terminal that is not virtual, LastTRMID stays empty, so the path has an empty
+            ' folder segment between the separators. The folder must already exist or StreamWriter
+            ' throws.
             DumpFN = Work_Folder & "\" & LastTRMID & "\" & "Dump.txt"
             Using STRM1 As New StreamWriter(DumpFN, False, System.Text.Encoding.Default)
                 STRM1.WriteLine(dRet)

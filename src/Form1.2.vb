@@ -392,6 +392,7 @@ Partial Public Class Form1
 
         If CommandLineArgs.Count = 4 And (CommandLineArgs(1).ToLower.Trim = "-autopilot") Then
             lblSystemType.Text = "P"
+            SetTranTypeOptions()
             LoadPriorityINI()
             lblPriorityJ.Visible = True
             ControlBox = False
@@ -685,6 +686,7 @@ Partial Public Class Form1
             If CommandLineArgs.Count = 5 And (CommandLineArgs(1).ToLower.Trim = "-autopos") Then
 
                 lblSystemType.Text = "A"
+                SetTranTypeOptions()
 
                 chkEMV_Zikuy.Enabled = False
                 cmbTranType.Enabled = False

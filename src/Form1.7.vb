@@ -728,8 +728,10 @@ Partial Public Class Form1
                 End Using
             End If
 
-            MultiTransResultsForm.lblFAIL.Text = (MultiTransResultsForm.lbFAIL.Items.Count - 4).ToString
-            MultiTransResultsForm.lblOK.Text = (MultiTransResultsForm.lbOK.Items.Count - 4).ToString
+            ' Each transaction has one result line, starting with its 3-digit code (or, after a resume,
+            ' the 4-digit card suffix) and a space; headers, reasons and totals do not.
+            MultiTransResultsForm.lblFAIL.Text = MultiTransResultsForm.lbFAIL.Items.Cast(Of String).Count(Function(l) l Like "### *" Or l Like "#### *").ToString
+            MultiTransResultsForm.lblOK.Text = MultiTransResultsForm.lbOK.Items.Cast(Of String).Count(Function(l) l Like "### *" Or l Like "#### *").ToString
 
             MultiTransResultsForm.lblOKfn.Text = OKfn
             MultiTransResultsForm.lblFAILfn.Text = FAILfn

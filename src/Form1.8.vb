@@ -760,7 +760,7 @@ Partial Public Class Form1
         Dim rStr As String = ""
 
         Try
-            sqlstr = "select * from lics where ID=" + "'" + sMachineID.Replace("'", "''") + "'"
+            sqlstr = "select * from lics where ID=" + "'" + +"'"
             RC = gWS._ZG_ODQ(TELNERA_FakeTerminal, TELNERA_FakePassword, "{" + sqlstr + "}", ds, RecordCount, ErrStr)
 
             If RC <> 0 Or RecordCount < 1 Then

@@ -22,33 +22,20 @@ Partial Class FormFlexReminder
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.lblHeader = New System.Windows.Forms.Label()
         Me.lblMsg = New System.Windows.Forms.Label()
         Me.btnClose = New System.Windows.Forms.Button()
         Me.SuspendLayout()
-        '
-        'lblHeader
-        '
-        Me.lblHeader.Font = New System.Drawing.Font("Arial", 18.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(177, Byte))
-        Me.lblHeader.ForeColor = System.Drawing.Color.OrangeRed
-        Me.lblHeader.Location = New System.Drawing.Point(12, 9)
-        Me.lblHeader.Name = "lblHeader"
-        Me.lblHeader.RightToLeft = System.Windows.Forms.RightToLeft.Yes
-        Me.lblHeader.Size = New System.Drawing.Size(521, 36)
-        Me.lblHeader.TabIndex = 0
-        Me.lblHeader.Text = "תזכורת - מסופון FLEX"
-        Me.lblHeader.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'lblMsg
         '
         Me.lblMsg.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(177, Byte))
         Me.lblMsg.ForeColor = System.Drawing.Color.SteelBlue
-        Me.lblMsg.Location = New System.Drawing.Point(12, 50)
+        Me.lblMsg.Location = New System.Drawing.Point(12, 9)
         Me.lblMsg.Name = "lblMsg"
         Me.lblMsg.RightToLeft = System.Windows.Forms.RightToLeft.Yes
-        Me.lblMsg.Size = New System.Drawing.Size(521, 120)
+        Me.lblMsg.Size = New System.Drawing.Size(521, 161)
         Me.lblMsg.TabIndex = 1
-        Me.lblMsg.Text = "לפני ביצוע עסקה בהצגת כרטיס במסופון FLEX" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "יש לסגור את שירות המסוף של FLEX הפועל ברקע" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "(Windows Services)" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "ניתן לבטל תזכורת זו בלשונית הגדרות"
+        Me.lblMsg.Text = ""
         Me.lblMsg.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'btnClose
@@ -69,7 +56,6 @@ Partial Class FormFlexReminder
         Me.ClientSize = New System.Drawing.Size(545, 230)
         Me.Controls.Add(Me.btnClose)
         Me.Controls.Add(Me.lblMsg)
-        Me.Controls.Add(Me.lblHeader)
         Me.CancelButton = Me.btnClose
         Me.ControlBox = False
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
@@ -83,7 +69,6 @@ Partial Class FormFlexReminder
 
     End Sub
 
-    Friend WithEvents lblHeader As System.Windows.Forms.Label
     Friend WithEvents lblMsg As System.Windows.Forms.Label
     Friend WithEvents btnClose As System.Windows.Forms.Button
 End Class

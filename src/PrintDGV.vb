@@ -9,6 +9,8 @@ Public Class PrintDGV
     Private m_Title As String = ""
     Private m_Row As Integer = 0
     Private m_Page As Integer = 0
+    Private m_Widths As List(Of Single)
+    Private m_FontSize As Single = 8
 
     ''' <summary>
     ''' Landscape turns the page for a wide table (the server's transactions table); the
@@ -42,16 +44,40 @@ Public Class PrintDGV
         Dim b As Rectangle = Rectangle.Round(New RectangleF(e.MarginBounds.X * 0.72F, e.MarginBounds.Y * 0.72F, e.MarginBounds.Width * 0.72F, e.MarginBounds.Height * 0.72F))
         Dim RTL As Boolean = (m_dgv.RightToLeft = RightToLeft.Yes)
         Dim cols As New List(Of DataGridViewColumn)
-        Dim widths As New List(Of Single)
         Dim total As Single = 0
-        Dim scale As Single = 1
         Dim y As Single = b.Top
-        Dim sf As New StringFormat(StringFormatFlags.NoWrap)
+        Dim sf As New StringFormat(StringFormatFlags.NoWrap Or StringFormatFlags.NoClip)
 
         e.Graphics.PageUnit = GraphicsUnit.Point
-        Using fTitle As New Font("Arial", 14, FontStyle.Bold), fHead As New Font("Arial", 8, FontStyle.Bold), fCell As New Font("Arial", 8)
+        ' The visible columns in their shown order.
+        For Each c As DataGridViewColumn In m_dgv.Columns
+            If c.Visible Then cols.Add(c)
+        Next
+        cols.Sort(Function(c1, c2) c1.DisplayIndex.CompareTo(c2.DisplayIndex))
+        ' On the first page each column gets the width of its widest text; when they are wider
+        ' than the page, widths and fonts shrink together, so every cell's whole text is printed.
+        If m_Widths Is Nothing Then
+            m_Widths = New List(Of Single)
+            Using fHead As New Font("Arial", 8, FontStyle.Bold), fCell As New Font("Arial", 8)
+                For Each c As DataGridViewColumn In cols
+                    Dim w As Single = e.Graphics.MeasureString(c.HeaderText, fHead).Width
+                    For Each r As DataGridViewRow In m_dgv.Rows
+                        If Not r.IsNewRow Then w = Math.Max(w, e.Graphics.MeasureString("" & Convert.ToString(r.Cells(c.Index).FormattedValue), fCell).Width)
+                    Next
+                    m_Widths.Add(w + 8)
+                    total += w + 8
+                Next
+            End Using
+            If total > b.Width Then
+                m_FontSize = 8 * b.Width / total
+                For i As Integer = 0 To m_Widths.Count - 1
+                    m_Widths(i) = m_Widths(i) * b.Width / total
+                Next
+            End If
+        End If
+
+        Using fTitle As New Font("Arial", 14, FontStyle.Bold), fHead As New Font("Arial", m_FontSize, FontStyle.Bold), fCell As New Font("Arial", m_FontSize)
             m_Page += 1
-            sf.Trimming = StringTrimming.EllipsisCharacter
             sf.LineAlignment = StringAlignment.Center
             If RTL Then sf.FormatFlags = sf.FormatFlags Or StringFormatFlags.DirectionRightToLeft
 
@@ -63,20 +89,7 @@ Public Class PrintDGV
             y += fCell.Height + 8
             sf.Alignment = StringAlignment.Near
 
-            ' The visible columns in their shown order, narrowed together to fit the page.
-            For Each c As DataGridViewColumn In m_dgv.Columns
-                If c.Visible Then cols.Add(c)
-            Next
-            cols.Sort(Function(c1, c2) c1.DisplayIndex.CompareTo(c2.DisplayIndex))
-            For Each c As DataGridViewColumn In cols
-                total += c.Width
-            Next
-            If total > b.Width Then scale = b.Width / total
-            For Each c As DataGridViewColumn In cols
-                widths.Add(c.Width * scale)
-            Next
-
-            y = DrawRow(e.Graphics, cols, widths, -1, b, y, RTL, fHead, sf)
+            y = DrawRow(e.Graphics, cols, m_Widths, -1, b, y, RTL, fHead, sf)
             Do While m_Row < m_dgv.Rows.Count
                 If m_dgv.Rows(m_Row).IsNewRow Or Not m_dgv.Rows(m_Row).Visible Then
                     m_Row += 1
@@ -86,7 +99,7 @@ Public Class PrintDGV
                     e.HasMorePages = True
                     Exit Sub
                 End If
-                y = DrawRow(e.Graphics, cols, widths, m_Row, b, y, RTL, fCell, sf)
+                y = DrawRow(e.Graphics, cols, m_Widths, m_Row, b, y, RTL, fCell, sf)
                 m_Row += 1
             Loop
         End Using

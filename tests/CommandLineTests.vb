@@ -102,10 +102,12 @@ Public Class CommandLineTests
         End Using
     End Sub
 
-    ''' <summary>Job 31: a minus sign makes a refund; the card typed, the answer in TransResult.txt and Int_OT.txt.</summary>
+    ''' <summary>Job 31: a minus sign makes a refund, even with refunds off in the settings; the card typed, the answer in TransResult.txt and Int_OT.txt.</summary>
     <Fact>
     Public Sub AutoPOS_Refund_AnswersInWorkFolder()
         Dim home As String = Caller.NewHome()
+        Dim ini As String = Path.Combine(home, "My GarbeRio", "GarbeRio-EMV.ini")
+        File.WriteAllText(ini, File.ReadAllText(ini).Replace("Zikuy=True", "Zikuy=False"))
         Using c As Caller = Caller.Start(home, "-terminalnum=" & Demo, "-autopos", "-transsum=-7.25", "-currency=376", "-privref=RF1")
             Dim w As String = c.Window("AutoPOS")
             c.Click(c.Window("^QA$"), 321, 168)   ' its close button

@@ -162,7 +162,14 @@ Public Class TokenTests
                        f.KtxtCardNumToken.Text = NEWPAN
                        f.btnTokenCreate.PerformClick()
                    End Sub)
-            Sql("update tokens set Created='2000-01-01 00:00:00' where PAN='" & NEWPAN & "'")
+            ' The token is made old on the stand-in's own file (its _ZG_ODQ only reads).
+            Using db As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Environment.GetEnvironmentVariable("OBMENO_DB"))
+                db.Open()
+                Dim cmd As Mono.Data.Sqlite.SqliteCommand = db.CreateCommand()
+                cmd.CommandText = "update tokens set Created='2000-01-01 00:00:00' where PAN=@pan"
+                cmd.Parameters.AddWithValue("@pan", NEWPAN)
+                Assert.Equal(1, cmd.ExecuteNonQuery())
+            End Using
             ClearMessages()
             UI.Run(Sub() f.btnTokenQuery.PerformClick())
             Assert.Contains("1000,2,998", UI.LastMessages())
@@ -368,6 +375,7 @@ Public Class MultiFileTests
             Dim failLines As String() = UI.Run(Function() r.lbFAIL.Items.Cast(Of Object).Select(Function(x) x.ToString).ToArray())
             Assert.Contains(okLines, Function(l) l.StartsWith("000") AndAlso l.Contains("100") AndAlso l.EndsWith("REF1"))
             Assert.Contains(failLines, Function(l) l.StartsWith("039") AndAlso l.EndsWith("REF2"))
+            Assert.Equal("1 1", UI.Run(Function() r.lblOK.Text & " " & r.lblFAIL.Text)) ' transactions, not lines
             CloseResults(f, r)
             ' The failed line is offered again as a retry file beside the input.
             Assert.Equal("4580000000000001,1230,50,,REF2" & vbCrLf, File.ReadAllText(Path.Combine(Dir, "loop__$__Retry__$__.REQ")))

@@ -143,8 +143,7 @@ Public Class SelfPayTests
             Assert.Equal("שורה,שם הלקוח,מייל הלקוח,סכום הפעולה,מזהה עסקה", log(0))
             Dim id As String = Sql("select TransID from selfpay where TransRef='B-1'").Rows(0)(0).ToString
             Assert.Equal("1,אבי,avi@shop.example,30," & id & ",הפעולה בוצעה בהצלחה", log(1))
-            Assert.StartsWith("2,רון,ron-at-shop,45,", log(2))
-            Assert.Contains("הפעולה נכשלה", log(2))
+            Assert.StartsWith("2,רון,ron-at-shop,45,,הפעולה נכשלה", log(2)) ' no voucher ID for a refused line
             Assert.Equal(0, Sql("select * from selfpay where TransRef='B-2'").Rows.Count)
         Finally
             CloseAndReturn(sp, f)

@@ -141,6 +141,25 @@ Public Class ServerDbTests
                        f.btnPrintServerTable.PerformClick()
                    End Sub)
             Assert.Contains("תקלה בהדפסת הדוח", UI.LastMessages())
+            ' A page as the printer draws it: every cell's whole text fits its column, fonts shrunk with the columns.
+            UI.Run(Sub()
+                       Dim p As Object = Activator.CreateInstance(GetType(PrintDGV), True)
+                       Program.SetField(p, "m_dgv", f.DataGridView2)
+                       Using bmp As New Drawing.Bitmap(1100, 850), g As Drawing.Graphics = Drawing.Graphics.FromImage(bmp)
+                           p.GetType().GetMethod("PrintPage", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(p,
+                               {Nothing, New PrintPageEventArgs(g, New Drawing.Rectangle(50, 50, 1000, 750), New Drawing.Rectangle(0, 0, 1100, 850), Nothing)})
+                           Dim widths As List(Of Single) = Program.GetField(p, "m_Widths")
+                           Dim cols As List(Of DataGridViewColumn) = f.DataGridView2.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).ToList()
+                           Using fnt As New Drawing.Font("Arial", CSng(Program.GetField(p, "m_FontSize")))
+                               For i As Integer = 0 To cols.Count - 1
+                                   For Each r As DataGridViewRow In f.DataGridView2.Rows
+                                       Dim t As String = "" & Convert.ToString(r.Cells(cols(i).Index).FormattedValue)
+                                       Assert.True(g.MeasureString(t, fnt).Width <= widths(i), cols(i).HeaderText & ": " & t)
+                                   Next
+                               Next
+                           End Using
+                       End Using
+                   End Sub)
             If PrinterSettings.InstalledPrinters.Count > 0 Then
                 ClearMessages()
                 UI.Run(Sub()
@@ -195,7 +214,7 @@ Public Class ServerDbTests
         End Try
     End Sub
 
-    ''' <summary>Job 20: terminal transmit (settles the row; listed by its reference) and the last dump, both in the terminal's folder.</summary>
+    ''' <summary>Job 20: terminal transmit (settles the row; listed by the reference as typed into its box) and the last dump.</summary>
     <Fact>
     Public Sub Transmit_SettlesAndLastDumpIsRetrieved()
         Dim f As Form1 = Program.Main()
@@ -221,12 +240,14 @@ Public Class ServerDbTests
             UI.Run(Sub()
                        f.TabControl1.SelectedTab = f.ServerDB
                        f.cmbDbMaxRecords.SelectedItem = "אסמכתא"
-                       f.txtAsmachta2Query.Text = ref
+                       f.txtAsmachta2Query.Text = Left(ref, f.txtAsmachta2Query.MaxLength) ' as much as the user can type
                        f.btnLoadTablefromDB.PerformClick()
                    End Sub)
             Assert.True(SelectRow(f, id))
             Assert.False(UI.Run(Function() f.btnCancelTransaction.Enabled))
 
+            ' Retrieve last dump writes it into Work_Folder itself for a terminal that is not virtual.
+            dump = Path.Combine(Module1.Work_Folder, "Dump.txt")
             File.Delete(dump)
             Try
                 UI.Run(Sub()

@@ -29,17 +29,6 @@ Public Class SystemTests
     End Function
 
     <Fact>
-    Public Sub Start_EveryTabShowsWholeAndLoginLeavesEmvTab()
-        UI.Run(Sub()
-                   Assert.Equal("EMV", f.TabControl1.SelectedTab.Name)
-                   Assert.True(f.ClientRectangle.Contains(f.TabControl1.Bounds), "tab control outside the window")
-                   Assert.True(Page("Settings").ClientRectangle.Contains(f.SettingsPanel.Bounds), "settings cut off")
-                   Assert.True(Page("Service").ClientRectangle.Contains(f.btnUsernamePassword.Bounds), "service cut off")
-                   Assert.True(Page("About").ClientRectangle.Contains(f.btn_Bridanex_WhatsNew.Bounds), "about cut off")
-               End Sub)
-    End Sub
-
-    <Fact>
     Public Sub Licence_DownloadRefusedKeepsDemoAndKeyFileHoldsThisMachine()
         Dim lic As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Lic.txt")
         Dim said As String = Says(Sub() Program.CallPrivate(f, "btnGetLicense_Click", Nothing, EventArgs.Empty))

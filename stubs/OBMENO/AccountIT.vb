@@ -1,16 +1,12 @@
-' Stand-in for the payment gateway's invoicing service (AccountIT_*): a terminal may issue documents
-' when its terminals.Trans (company code) is set; documents are kept in `ait_docs`, the number
+' Stand-in for the payment gateway's invoicing service (AccountIT_*): its licence check refuses every
+' terminal (the program lets a demo terminal issue anyway); documents are kept in `ait_docs`, the number
 ' returned is the new document number (>= 1), errors are <= 0. Customer and item lists are built
 ' from the documents issued so far ("code|name|ID|email" and "code|description|price", LF lines).
 Partial Public Class Service
 
     Public Function AccountIT_ChkLicense(ByVal TerminalNum As String, ByVal TerminalPassword As String, ByRef HasLicense As Integer, ByRef ErrDesc As String) As Integer
-        Dim term As DataRow = Db.Terminal(TerminalNum, TerminalPassword)
-        If term Is Nothing Then
-            ErrDesc = Db.ErrText(Db.E_LOGIN)
-            Return Db.E_LOGIN
-        End If
-        HasLicense = If(term("Trans").ToString.Trim <> "", 1, 0)
+        ' A licence stand-in: the invoicing licence is refused for every terminal.
+        HasLicense = 0
         ErrDesc = ""
         Return 0
     End Function

@@ -35,7 +35,6 @@ Public Module Db
     Public Const E_SETTLED As Integer = 504
     Public Const E_BADPARAM As Integer = 505
     Public Const E_NOFILE As Integer = 506
-    Public Const E_NOTREADY As Integer = 507
     Public Const E_DUPLICATE As Integer = 508
     Public Const E_NOTPAIRED As Integer = 509
     Public Const E_TOKEN_EXISTS As Integer = 923
@@ -61,7 +60,6 @@ Public Module Db
         {E_SETTLED, "העסקה כבר שודרה ולא ניתן לבטלה"},
         {E_BADPARAM, "נתוני בקשה חסרים או שגויים"},
         {E_NOFILE, "הקובץ לא נמצא"},
-        {E_NOTREADY, "התשובות טרם מוכנות"},
         {E_DUPLICATE, "מזהה העסקה כבר קיים"},
         {E_NOTPAIRED, "המסופון אינו מצומד"},
         {E_TOKEN_EXISTS, "קיים אסימון לכרטיס זה"},

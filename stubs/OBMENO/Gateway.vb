@@ -33,7 +33,6 @@ Public Class TxRequest
     Public Payment1 As Double = 0
     Public PaymentN As Double = 0
     Public TransRef As String = ""    ' Addendum1Settl (private reference)
-    Public Remark As String = ""      ' Addendum2Settl
     Public CaptureUID As String = ""  ' "7,UID" in the caller's ErrorDesc: capture of that J5 hold
     Public TransCode As String = ""   ' "" = from EntryMode
 End Class
@@ -205,13 +204,6 @@ Public Module Gateway
         Return ""
     End Function
 
-    Public Function CurrencyCode(ByVal name As String) As Integer
-        For Each c As Integer In {376, 840, 978, 826, 124, 36}
-            If CurrencyName(c) = name Then Return c
-        Next
-        Return CInt(Val(name))
-    End Function
-
     Public Function EntryName(ByVal mode As String) As String
         Select Case If(mode, "").Trim.ToUpper
             Case "50" : Return "טלפוני"
@@ -285,7 +277,6 @@ Public Module Gateway
         If id <> "" AndAlso Not ValidID(id) Then Return Fail(r, Db.E_BADID)
 
         Dim tt As Integer = CInt(Val(If(q.TransType, "")))
-        If tt = 0 Then tt = 1
         If TransTypeName(tt) = "" Then Return Fail(r, Db.E_BADPARAM)
         Dim sum As Double = q.Sum
         If tt = 53 Then sum = Math.Abs(sum)

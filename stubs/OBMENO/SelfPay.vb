@@ -18,6 +18,7 @@ Partial Public Class Service
         Dim id As String = If(TransactionID, "").Trim
         Select Case OpCode
             Case 0
+                TransactionID = ""
                 If TransSum = 0 OrElse Not If(CustomerEmail, "").Contains("@") Then Return Bad(ErrorDescription, Db.E_BADPARAM)
                 If Gateway.CurrencyName(TransactionCurrency) = "" Then Return Bad(ErrorDescription, Db.E_BADCURRENCY)
                 If TransactionTashlumim < 0 OrElse TransactionTashlumim > 36 OrElse CreditType < 1 OrElse CreditType > 3 Then Return Bad(ErrorDescription, Db.E_BADPAYMENTS)

@@ -9,7 +9,7 @@ Partial Public Class Service
         Dim q As New TxRequest With {.TerminalNum = If(TerminalNUM, ""), .Password = Password, .TransID = TransactionID, .PrmJ = PrmJ,
             .PAN = PAN, .Expiry = Expiry, .Sum = TransSum, .CVV2 = CVV2, .ID = ID, .ApprovalCode = ApprovalCode, .PosNum = PosNum,
             .CashBack = CashBackSum, .EntryMode = EntryMode, .Currency = Currency, .CreditTerms = CreditTerms, .TransType = TransType,
-            .Payments = Payments, .Payment1 = Payment1, .PaymentN = PaymentN, .TransRef = Addendum1Settl, .Remark = Addendum2Settl}
+            .Payments = Payments, .Payment1 = Payment1, .PaymentN = PaymentN, .TransRef = Addendum1Settl}
         ' ErrorDesc comes in as "7,<UID>" for the capture of a J5 hold (frmManageJ5, Form1.7).
         Dim inp As String = If(ErrorDesc, "").Trim
         If inp.StartsWith("7,") Then q.CaptureUID = inp.Substring(2).Trim
@@ -211,7 +211,7 @@ Partial Public Class Service
         Dim realTerm As String = term("OBMENO_Terminal").ToString.Trim
         If realTerm = "" Then realTerm = TerminalNUM.Trim
         Dim n As Integer = CInt(Db.Scalar("select count(*) from transmits")) + 1
-        Dim ref As String = DateTime.Now.ToString("yyMMdd") & n.ToString("0000")
+        Dim ref As String = DateTime.Now.ToString("yyMM") & n.ToString("0000")
         Dim rows As DataTable = Db.Query("select * from transactions where TerminalNum=? and SettlementRef='0' and Status=? order by LineNum",
                                          realTerm, Gateway.ST_APPROVED)
         Dim inv As CultureInfo = CultureInfo.InvariantCulture

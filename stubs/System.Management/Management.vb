@@ -18,10 +18,6 @@ Public Class ObjectQuery
 
     Public Sub New()
     End Sub
-
-    Public Sub New(ByVal query As String)
-        QueryString = query
-    End Sub
 End Class
 
 ' SelectQuery("Win32_Processor") means "SELECT * FROM Win32_Processor"; a full query is kept as is.
@@ -115,12 +111,6 @@ Public Class ManagementObjectCollection
             _items.Add(New ManagementObject(r))
         Next
     End Sub
-
-    Public ReadOnly Property Count As Integer
-        Get
-            Return _items.Count
-        End Get
-    End Property
 
     Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
         Return _items.GetEnumerator()

@@ -295,6 +295,8 @@ Public Class SystemTests
         File.WriteAllText("WhatsNew.RTF", "{\rtf1\ansi\deff0{\fonttbl{\f0 Arial;}}\f0 Version notes\par}")
         Try
             UI.Run(Sub() f.TabControl1.SelectedTab = Page("About"))
+            ' The button answers a click only once the window takes input again after the earlier tests.
+            Assert.True(UI.WaitFor(Function() f.Enabled AndAlso f.btn_Bridanex_WhatsNew.CanSelect, 20), "what's new button not usable")
             Children.Later(f, Sub() f.btn_Bridanex_WhatsNew.PerformClick())
             Dim w As Form_WhatsNew = Children.Open(Of Form_WhatsNew)()
             UI.Run(Sub()

@@ -730,8 +730,9 @@ Partial Public Class Form1
 
             ' Each transaction has one result line, starting with its 3-digit code (or, after a resume,
             ' the 4-digit card suffix) and a space; headers, reasons and totals do not.
-            MultiTransResultsForm.lblFAIL.Text = MultiTransResultsForm.lbFAIL.Items.Cast(Of String).Count(Function(l) l Like "### *" Or l Like "#### *").ToString
-            MultiTransResultsForm.lblOK.Text = MultiTransResultsForm.lbOK.Items.Cast(Of String).Count(Function(l) l Like "### *" Or l Like "#### *").ToString
+            Dim IsResultLine As Func(Of String, Boolean) = Function(l) l Like "### *" Or l Like "#### *"
+            MultiTransResultsForm.lblFAIL.Text = MultiTransResultsForm.lbFAIL.Items.Cast(Of String).Count(IsResultLine).ToString
+            MultiTransResultsForm.lblOK.Text = MultiTransResultsForm.lbOK.Items.Cast(Of String).Count(IsResultLine).ToString
 
             MultiTransResultsForm.lblOKfn.Text = OKfn
             MultiTransResultsForm.lblFAILfn.Text = FAILfn

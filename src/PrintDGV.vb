@@ -44,7 +44,6 @@ Public Class PrintDGV
         Dim b As Rectangle = Rectangle.Round(New RectangleF(e.MarginBounds.X * 0.72F, e.MarginBounds.Y * 0.72F, e.MarginBounds.Width * 0.72F, e.MarginBounds.Height * 0.72F))
         Dim RTL As Boolean = (m_dgv.RightToLeft = RightToLeft.Yes)
         Dim cols As New List(Of DataGridViewColumn)
-        Dim total As Single = 0
         Dim y As Single = b.Top
         Dim sf As New StringFormat(StringFormatFlags.NoWrap Or StringFormatFlags.NoClip)
 
@@ -60,19 +59,17 @@ Public Class PrintDGV
             m_Widths = New List(Of Single)
             Using fHead As New Font("Arial", 8, FontStyle.Bold), fCell As New Font("Arial", 8)
                 For Each c As DataGridViewColumn In cols
-                    Dim w As Single = e.Graphics.MeasureString(c.HeaderText, fHead).Width
+                    Dim w As Single = e.Graphics.MeasureString(CellText(-1, c), fHead).Width
                     For Each r As DataGridViewRow In m_dgv.Rows
-                        If Not r.IsNewRow Then w = Math.Max(w, e.Graphics.MeasureString("" & Convert.ToString(r.Cells(c.Index).FormattedValue), fCell).Width)
+                        If Not r.IsNewRow Then w = Math.Max(w, e.Graphics.MeasureString(CellText(r.Index, c), fCell).Width)
                     Next
                     m_Widths.Add(w + 8)
-                    total += w + 8
                 Next
             End Using
+            Dim total As Single = m_Widths.Sum()
             If total > b.Width Then
                 m_FontSize = 8 * b.Width / total
-                For i As Integer = 0 To m_Widths.Count - 1
-                    m_Widths(i) = m_Widths(i) * b.Width / total
-                Next
+                m_Widths = m_Widths.Select(Function(w) w * b.Width / total).ToList()
             End If
         End If
 
@@ -120,17 +117,19 @@ Public Class PrintDGV
         For i As Integer = 0 To cols.Count - 1
             If RTL Then x -= widths(i)
             r = New RectangleF(x, y, widths(i), h)
-            If iRow < 0 Then
-                g.FillRectangle(Brushes.Gainsboro, r)
-                txt = cols(i).HeaderText
-            Else
-                txt = "" & Convert.ToString(m_dgv.Rows(iRow).Cells(cols(i).Index).FormattedValue)
-            End If
+            If iRow < 0 Then g.FillRectangle(Brushes.Gainsboro, r)
+            txt = CellText(iRow, cols(i))
             g.DrawRectangle(Pens.Gray, r.X, r.Y, r.Width, r.Height)
             g.DrawString(txt, fnt, Brushes.Black, New RectangleF(r.X + 2, r.Y, r.Width - 4, r.Height), sf)
             If Not RTL Then x += widths(i)
         Next
         Return y + h
+    End Function
+
+    ''' <summary>The text printed in a cell of column c: its header for iRow = -1.</summary>
+    Private Function CellText(ByVal iRow As Integer, ByVal c As DataGridViewColumn) As String
+        If iRow < 0 Then Return c.HeaderText
+        Return "" & Convert.ToString(m_dgv.Rows(iRow).Cells(c.Index).FormattedValue)
     End Function
 
 End Class

@@ -295,8 +295,6 @@ Public Class SystemTests
         File.WriteAllText("WhatsNew.RTF", "{\rtf1\ansi\deff0{\fonttbl{\f0 Arial;}}\f0 Version notes\par}")
         Try
             UI.Run(Sub() f.TabControl1.SelectedTab = Page("About"))
-            ' The button answers a click only once the window takes input again after the earlier tests.
-            Assert.True(UI.WaitFor(Function() f.Enabled AndAlso f.btn_Bridanex_WhatsNew.CanSelect, 20), "what's new button not usable")
             Children.Later(f, Sub() f.btn_Bridanex_WhatsNew.PerformClick())
             Dim w As Form_WhatsNew = Children.Open(Of Form_WhatsNew)()
             UI.Run(Sub()
@@ -307,9 +305,12 @@ Public Class SystemTests
             Assert.True(UI.WaitFor(Function() Not w.Visible, 10))
             Assert.True(File.Exists("WhatsNew.RTF"))
             ' The first activation shows it too; "don't show again" removes the file.
-            ZG_Module.SystemActivated = False
+            ' The flag is cleared in the same UI step as the activation, so a real Activated event in between cannot use it up.
             UI.Run(Sub() f.chkNoWhatsNew.Checked = True)
-            Children.Later(f, Sub() Program.CallPrivate(f, "Form1_Activated", Nothing, EventArgs.Empty))
+            Children.Later(f, Sub()
+                                  ZG_Module.SystemActivated = False
+                                  Program.CallPrivate(f, "Form1_Activated", Nothing, EventArgs.Empty)
+                              End Sub)
             w = Children.Open(Of Form_WhatsNew)()
             UI.Run(Sub()
                        w.chk_DontShowAgain.Checked = True

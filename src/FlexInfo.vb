@@ -58,8 +58,11 @@ Public Class FlexInfo
             _ReadTimeout = gWS.Timeout
             'New 1000 = 1 sec
             gWS.Timeout = 10000
-            iReply = gWS.OBMENO_mFlex_GetMerchantInfo(lbl_TerminalNum.Text, lbl_TerminalPassword.Text, lbl_TerminalID.Text, strTerminalNumber, strMerchantName, strReceipt, strRefNum, strBrowserKey, strReplyMsg)
-            gWS.Timeout = _ReadTimeout
+            Try
+                iReply = gWS.OBMENO_mFlex_GetMerchantInfo(lbl_TerminalNum.Text, lbl_TerminalPassword.Text, lbl_TerminalID.Text, strTerminalNumber, strMerchantName, strReceipt, strRefNum, strBrowserKey, strReplyMsg)
+            Finally
+                gWS.Timeout = _ReadTimeout
+            End Try
 
             If iReply = 0 Then
                 _FlexTerminalNumber = strTerminalNumber
@@ -132,6 +135,7 @@ Public Class FlexInfo
         If Button1.Enabled = False Then Exit Sub
 
         Dim sMsg As String = ""
+        Dim sErrMsg As String = ""
         Dim iReply As Integer = -1
 
         Dim BinSelected As Boolean = False
@@ -154,11 +158,13 @@ Public Class FlexInfo
 
         '------------------------ FLEX - Get Startup Info -------------------------------------------------------
         iReply = FLEX_Get_Server_Name(sServerName, sMsg)
-        If iReply = 0 Then lbl_Server.Text = sServerName
+        If iReply = 0 Then lbl_Server.Text = sServerName Else sErrMsg = sMsg
         iReply = FLEX_Get_Merchant_Info(sMerchantName, sMerchantNum, sMsg)
         If iReply = 0 Then
             lbl_SHVA_TerminalName.Text = sMerchantName
             lbl_SHVA_TerminalNum.Text = sMerchantNum
+        Else
+            sErrMsg = If(sErrMsg = "", sMsg, sErrMsg & vbCrLf & sMsg)
         End If
 
         sEndTime = Now
@@ -174,6 +180,8 @@ Public Class FlexInfo
         lbl_WaitMsg.Visible = False
 
         Me.Enabled = True
+
+        If sErrMsg <> "" Then MsgBox(sErrMsg)
     End Sub
 
     Private Sub ClearFields()

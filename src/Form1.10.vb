@@ -240,7 +240,7 @@ Partial Public Class Form1
         flex_MessageText = ""
         FlexResult = -1
 
-        If Me.lblSystemType.Text = "P" Then PriorityJNum = CInt(Me.lblPriorityJ.Text)
+        If Me.lblSystemType.Text = "P" AndAlso IsNumeric(Me.lblPriorityJ.Text) Then PriorityJNum = CInt(Me.lblPriorityJ.Text)
         If Me.RadioEMV_PinPad.Checked Then
             If Me.chkPinPadAttached.Checked Then
                 FlexResult = AshEMV_CC_Transaction(EMV_TerminalFolder, PriorityJNum, Me.txtEMV_PAN.Text, ValidData, CDbl(Me.txtEMV_TransSum.Text), Me.txtEMV_CVV2.Text,
@@ -344,12 +344,13 @@ Partial Public Class Form1
                             Else
                                 zMsg("תקלה בתקשורת עם המסופון" & vbCrLf & "נסה לבצע צימוד מחדש" & vbCrLf & sRet & vbCrLf & Err_Text, "OK", "", Color.Red, Color.Yellow)
                                 pSTR = ""
+                                FlexResult = -1
                             End If
                         End If
                         gWS.Timeout = iVal
                         ' A non-zero device error code becomes the result and the code sent to the
                         ' outcome messages. CInt needs it to be numeric.
-                        If Err_ID <> "0" Then FlexResult = CInt(Err_ID)
+                        If Not String.IsNullOrEmpty(Err_ID) AndAlso Err_ID <> "0" Then FlexResult = CInt(Err_ID)
                         flex_RawID = Err_ID
                         flex_RawType = Err_Text
                         flex_CommandType = Asmcta
@@ -387,6 +388,7 @@ Partial Public Class Form1
                             Else
                                 zMsg("תקלה בתקשורת עם המסופון" & vbCrLf & "נסה לבצע צימוד מחדש" & vbCrLf & sRet & vbCrLf & Err_Text, "OK", "", Color.Red, Color.Yellow)
                                 pSTR = ""
+                                FlexResult = -1
                             End If
                             gWS.Timeout = iVal
                             ' CDbl is used here, so a code like "00" counts as zero. The
@@ -398,9 +400,16 @@ Partial Public Class Form1
                             flex_Pinpad_mNote = PrinterData
                             flex_Pinpad_cNote = LCD_Text
 
+                        Else
+                            flex_RawID = FlexResult.ToString
+                            flex_RawType = sRet
                         End If
                     End If
+                Else
+                    flex_RawID = FlexResult.ToString
+                    flex_RawType = sRet
                 End If 'vuid
+                gWS.Timeout = iVal
             End If
         Else
             ' The card-not-present path goes to the virtual terminal number when one is set.
@@ -576,8 +585,9 @@ Partial Public Class Form1
                                 Me.PictureBox3.Image = Nothing
                                 Dim fs As New System.IO.FileStream(JpgFN, FileMode.Open)
                                 Dim _img As Image = Image.FromStream(fs)
+                                Dim bmp As Bitmap = New Bitmap(_img)
+                                _img.Dispose()
                                 fs.Close()
-                                Dim bmp As Bitmap = _img
                                 Me.PictureBox3.Image = bmp
                                 System.IO.File.Delete(JpgFN)
 

@@ -210,12 +210,18 @@ NEXT_TNUM:
                 sw.Close()
             End Using
 
-            If System.IO.File.Exists(destFolder & "\tran*.*") Then Kill(destFolder & "\tran*.*")
+            For Each sTranFile As String In Directory.GetFiles(destFolder, "tran*.*")
+                System.IO.File.Delete(sTranFile)
+            Next
 
             bRet = True
 
         Catch ex As Exception
             txt = ex.Message
+            Try
+                If Directory.Exists(destFolder) Then Directory.Delete(destFolder, True)
+            Catch
+            End Try
             bRet = False
         End Try
         txt = ""
@@ -256,7 +262,7 @@ NEXT_TNUM:
             If txtEMV_TransSum.Text = "" Then txtEMV_TransSum.Text = "1"
             If txtEMV_PAN.Text = "" Then txtEMV_PAN.Text = "375510391000473"
             cmbEMV_ExpiryMonth.SelectedIndex = 2
-            cmbEMV_ExpiryYear.SelectedIndex = 2022 - Year(Today)
+            cmbEMV_ExpiryYear.SelectedIndex = Math.Max(0, 2022 - Year(Today))
             txtEMV_CVV2.Text = "712"
 
             If Not lblSystemType.Text = "P" Then
@@ -306,7 +312,11 @@ NEXT_TNUM:
             FormWaitMsg.lblMSG.Text = msg
             FormWaitMsg.Refresh()
 
-            If System.IO.File.Exists(gTerminalFolder & "\tran*.*") Then Kill(gTerminalFolder & "\tran*.*")
+            If Directory.Exists(gTerminalFolder) Then
+                For Each sTranFile As String In Directory.GetFiles(gTerminalFolder, "tran*.*")
+                    System.IO.File.Delete(sTranFile)
+                Next
+            End If
 
             If DoSettlement(gTerminalNum) Then
                 msg = ""
@@ -357,7 +367,7 @@ NEXT_TNUM:
 
         sCmd = "select * from terminals where TerminalNum='" & Replace(CStr(tNum), "'", "''") & "'"
         iRet = gWS._ZG_ODQ("YOUR_USER_ID", "YOUR_PASSWORD", "{" & sCmd & "}", ds, tCount, err1)
-        If iRet = 0 And tCount > 0 And ds.Tables("Table").Rows.Count > 0 Then
+        If iRet = 0 AndAlso tCount > 0 AndAlso ds.Tables("Table") IsNot Nothing AndAlso ds.Tables("Table").Rows.Count > 0 Then
             sMsg = ds.Tables("Table").Rows(0)("SelfTransmit").ToString.Trim
             btnSelfTransmit.Enabled = IIf(sMsg = "1", True, False)
             chkEmvOpenDump.Enabled = IIf(sMsg = "1", True, False)
@@ -415,15 +425,15 @@ NEXT_TNUM:
                         DGV_EMV_HokLlines.Columns(2).HeaderText = "סכום"
                         DGV_EMV_HokLlines.Columns(3).HeaderText = "קוד אישור"
                         DGV_EMV_HokLlines.Columns(4).HeaderText = "אסמכתא פרטית"
-                        DGV_EMV_HokLlines.Columns(5).HeaderText = "פרמטר J"
-                        DGV_EMV_HokLlines.Columns(6).HeaderText = "קוד אימות"
-                        DGV_EMV_HokLlines.Columns(7).HeaderText = "תעודת זהות"
-                        DGV_EMV_HokLlines.Columns(8).HeaderText = "מזהה שבא"
+                        If DGV_EMV_HokLlines.Columns.Count > 5 Then DGV_EMV_HokLlines.Columns(5).HeaderText = "פרמטר J"
+                        If DGV_EMV_HokLlines.Columns.Count > 6 Then DGV_EMV_HokLlines.Columns(6).HeaderText = "קוד אימות"
+                        If DGV_EMV_HokLlines.Columns.Count > 7 Then DGV_EMV_HokLlines.Columns(7).HeaderText = "תעודת זהות"
+                        If DGV_EMV_HokLlines.Columns.Count > 8 Then DGV_EMV_HokLlines.Columns(8).HeaderText = "מזהה שבא"
 
                         If DGV_EMV_HokLlines.Columns.Count = 5 Then
-                            DGV_EMV_HokLlines.Columns(5).Visible = False
-                            DGV_EMV_HokLlines.Columns(6).Visible = False
-                            DGV_EMV_HokLlines.Columns(7).Visible = False
+                            If DGV_EMV_HokLlines.Columns.Count > 5 Then DGV_EMV_HokLlines.Columns(5).Visible = False
+                            If DGV_EMV_HokLlines.Columns.Count > 6 Then DGV_EMV_HokLlines.Columns(6).Visible = False
+                            If DGV_EMV_HokLlines.Columns.Count > 7 Then DGV_EMV_HokLlines.Columns(7).Visible = False
                         End If
 
                         For i = 0 To DGV_EMV_HokLlines.Rows.Count - 1
@@ -619,6 +629,8 @@ NEXT_TNUM:
 
         Catch ex As Exception
             sErr = ex.Message
+            WaitForm.Close()
+            Me.Enabled = True
             zMsg("פעולת שידור נכשלה" & vbCrLf & sErr, "OK", "", Color.Red, Color.Yellow, True)
             Exit Sub
         End Try
@@ -653,7 +665,7 @@ NEXT_TNUM:
         btnNewHokFile.Enabled = False
         btnExistingHokFile.Enabled = False
         lblWorkFolder.Text = Work_Folder
-        lblFileName.Text = "NewHOK_" & TerminalNum & "_" & Format(Now, "yyyyMMdd") & "_" & Format(Now, "hhmmss") & ".REQ"
+        lblFileName.Text = "NewHOK_" & TerminalNum & "_" & Format(Now, "yyyyMMdd") & "_" & Format(Now, "HHmmss") & ".REQ"
         panelHOKinit.Enabled = True
         lblHokFileType.Text = "קובץ חדש"
         txtCardNumJ5.Focus()

@@ -84,7 +84,7 @@ Partial Public Class Form1
             Beep()
             Exit Sub
         End If
-        If txtTransSumJ5.Text.Length = 0 Then
+        If txtTransSumJ5.Text.Length = 0 OrElse Not IsNumeric(txtTransSumJ5.Text) Then
             txtTransSumJ5.Focus()
             Beep()
             Exit Sub
@@ -260,9 +260,7 @@ Partial Public Class Form1
         Me.Enabled = False
 
         RC = AshEMV_Init_PinPad(MyFolder)
-        If RC Then
-            frmEMV_WaitPP_Init.Close()
-        End If
+        frmEMV_WaitPP_Init.Close()
         Me.Enabled = True
         Return RC
     End Function
@@ -564,7 +562,7 @@ Partial Public Class Form1
                 Dim mResponse As String = ""
 
                 retVal = gWS._ZG_ODQ("YOUR_TERMINAL_ID", "YOUR_TERMINAL_PASSWORD", "{" & qx & "}", DS_NewT, mNumrecs, mResponse)
-                If retVal = 0 And mNumrecs > 0 And DS_NewT.Tables("Table").Rows.Count > 0 Then
+                If retVal = 0 AndAlso mNumrecs > 0 AndAlso DS_NewT.Tables("Table") IsNot Nothing AndAlso DS_NewT.Tables("Table").Rows.Count > 0 Then
                     sItem = DS_NewT.Tables("Table").Rows(0).Item("OBMENO_Terminal").ToString.Trim
                     VirtT = sItem
                 End If
@@ -747,10 +745,10 @@ Partial Public Class Form1
         ChkCNP_Telephone.Checked = Not (ChkCNP_Signature.Checked)
     End Sub
     Private Sub RadioCVV2_NotReadable_CheckedChanged(sender As Object, e As EventArgs) Handles RadioCVV2_NotReadable.CheckedChanged
-        txtEMV_CVV2.Text = "AAAA"
+        If RadioCVV2_NotReadable.Checked Then txtEMV_CVV2.Text = "AAAA"
     End Sub
     Private Sub RadioCVV2_NotPrinted_CheckedChanged(sender As Object, e As EventArgs) Handles RadioCVV2_NotPrinted.CheckedChanged
-        txtEMV_CVV2.Text = "BBBB"
+        If RadioCVV2_NotPrinted.Checked Then txtEMV_CVV2.Text = "BBBB"
     End Sub
     Private Sub txtEMV_CVV2_TextChanged(sender As Object, e As EventArgs) Handles txtEMV_CVV2.TextChanged
         ' AAAA and BBBB are markers set by the not-readable and not-printed radios. Any other text
@@ -762,10 +760,13 @@ Partial Public Class Form1
     End Sub
 
     Private Sub imgUP_Click(sender As Object, e As EventArgs) Handles imgUP.Click
+        If DataGridView2.RowCount = 0 Then Exit Sub
         DataGridView2.FirstDisplayedScrollingRowIndex = 0
         DataGridView2.Rows(0).Selected = True
     End Sub
     Private Sub imgDOWN_Click(sender As Object, e As EventArgs) Handles imgDOWN.Click
+        If DataGridView2.RowCount = 0 Then Exit Sub
+        DataGridView2.CurrentCell = DataGridView2.Item(0, DataGridView2.RowCount - 1)
         DataGridView2.Rows(DataGridView2.RowCount - 1).Selected = True
         DataGridView2.FirstDisplayedScrollingRowIndex = DataGridView2.RowCount - 1
     End Sub

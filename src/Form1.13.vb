@@ -138,6 +138,7 @@ Partial Public Class Form1
 
         If iRet = 0 Then
         Else
+            Answer = iRet.ToString
             ' The description goes into the Me.sRet field, not the local sRet.
             iRet = gWS.OBMENO_GetErrorDescription(TerminalNum, TerminalPassword, lblTransID.Text, iRet.ToString, Me.sRet)
             If iRet = 0 Then
@@ -145,8 +146,7 @@ Partial Public Class Form1
             Else
                 MsgBox("שגיאה לא מוכרת", MsgBoxStyle.MsgBoxRight + MsgBoxStyle.Critical, "")
             End If
-            ' iRet now holds the description lookup's result, not the request's error code.
-            Answer = iRet.ToString
+            ' Answer holds the request's error code, kept before the description lookup.
             Call DoPriorityIntOT(Answer)
             Call EndAppNow()
         End If
@@ -198,7 +198,7 @@ Partial Public Class Form1
                 Sr.Close()
             End Using
             sRet = sRet.Replace(vbCr, "")
-            MultiLines = sRet.Split(vbLf)
+            MultiLines = sRet.Split(New Char() {ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
             iMaxLines = MultiLines.Length - 1
 
             Batchfile = ""
@@ -239,10 +239,10 @@ Partial Public Class Form1
                     IsReturnTransaction = False
                 End If
 
-                ' The 4th Dprm character selects the currency. CoinUnit is not reset for each
-                ' line, so 0, 4, 8 or any other digit reuses the previous line's code, or empty on
-                ' the first line.
+                ' The 4th Dprm character selects the currency. CoinUnit is reset for each
+                ' line, so 0, 4, 8 or any other digit leaves it empty.
                 DprmPart = Mid(pDprm, 4, 1)
+                CoinUnit = ""
                 Select Case DprmPart
                     Case "0"
                     Case "1" 'ISR
@@ -340,7 +340,7 @@ EndBatch:
 
     ''' <summary>
     ''' Builds one fixed-width legacy answer record from a comma-separated batch answer line and its
-    ''' matching input line. Any exception leaves the record as built so far, or empty.
+    ''' matching input line. Any exception is passed on to the caller.
     ''' </summary>
     Public Function HOK2OldIntOT96(ByVal otLine As String, ByVal inLine As String) As String
         Dim RetLine As String = ""
@@ -419,7 +419,7 @@ EndBatch:
             If iRet = 0 And numRecs > 0 Then
                 tmpDBGAns = dtDBG.Tables("Table").Rows(0).Item("CardName").ToString.Trim
                 ' Right-aligns the card name in 15 characters. A name longer than 15 gives a
-                ' negative count, which throws, and the function then returns an empty record.
+                ' negative count, which throws out of the function.
                 tmpLine = New String(" ", 15 - tmpDBGAns.Length) & tmpDBGAns
                 tmpDBGAns = tmpLine
                 EmptyPlaces = tmpDBGAns.Length
@@ -565,6 +565,7 @@ EndBatch:
 
         Catch ex As Exception
             ErrorMSG = ex.Message
+            Throw
         End Try
         tmpLine = ""
         Return RetLine

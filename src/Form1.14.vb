@@ -375,6 +375,7 @@ ExtendedClientsProceed:
 
         Catch ex As Exception
             sRet = ex.Message
+            If (OrgTimeOut <> 0) Then gWS.Timeout = OrgTimeOut
             Call ShowWaitForm(False, "")
 
             zMsg("עידכון פרמטרים למסופון נכשל" & vbCrLf &
@@ -570,7 +571,7 @@ ExtendedClientsProceed:
         iRet = gWS._ZG_ODQ("<service-user>", "<service-password>", "{" & sTable & "}", dsDataset, MaxRecords, sRet)
 
         sErrMessage = ""
-        If (iRet = 0 And MaxRecords > 0 And dsDataset.Tables("Table").Rows.Count > 0) Then
+        If (iRet = 0 AndAlso MaxRecords > 0 AndAlso dsDataset.Tables("Table").Rows.Count > 0) Then
             PAN = dsDataset.Tables("Table").Rows(0).Item("CardNum").ToString.Trim
             TransSum = dsDataset.Tables("Table").Rows(0).Item("TransSUM").ToString.Trim
             UID = dsDataset.Tables("Table").Rows(0).Item("ExtraInfo").ToString.Trim

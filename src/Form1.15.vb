@@ -281,12 +281,16 @@ Partial Public Class Form1
                 Return True
             End If
 
+            File.Delete(FileTransID_FN)
             WSfuncResult = gWS.OBMENO_AshEMV_GetErrorDescription(TerminalNum, TerminalPassword, WSfuncResult, Msg)
             Msg = "קובץ החיובים לא הועלה לשרת" & vbNewLine & Msg
             zMsg(Msg, "OK", "", Color.Red, Color.Yellow, True)
             Return False
 
         Catch ex As Exception
+            If File.Exists(FileTransID_FN) Then
+                File.Delete(FileTransID_FN)
+            End If
             WaitForm.Close()
             zMsg(ex.Message, "OK", "", Color.Red, Color.Yellow, True)
         End Try
@@ -452,13 +456,13 @@ Partial Public Class Form1
             MultiTransResultsForm.lbFAIL.SelectedIndex = -1
             MultiTransResultsForm.lbOK.SelectedIndex = -1
 
-            ANSfields = OK_str.Split(CChar(vbCr))
+            ANSfields = OK_str.Split(New String() {vbCrLf}, StringSplitOptions.None)
             For i = 0 To ANSfields.Length - 1
                 InputTXT = ANSfields(i)
                 MultiTransResultsForm.lbOK.Items.Add(InputTXT)
             Next i
 
-            ANSfields = FAIL_str.Split(CChar(vbCr))
+            ANSfields = FAIL_str.Split(New String() {vbCrLf}, StringSplitOptions.None)
             For i = 0 To ANSfields.Length - 1
                 InputTXT = ANSfields(i)
                 MultiTransResultsForm.lbFAIL.Items.Add(InputTXT)

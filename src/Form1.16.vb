@@ -63,6 +63,7 @@ Partial Public Class Form1
             End If
 
         Catch ex As Exception
+            If WasTimeOut <> 0 Then gWS.Timeout = WasTimeOut
             _FlexTerminalNumber = ""
             _FlexMerchantName = ""
             WS_Error_Message = ex.Message
@@ -173,6 +174,7 @@ Partial Public Class Form1
             If iRetCode = 0 Then _FlexServerName = WS_ServerName
 
         Catch ex As Exception
+            If WasTimeOut <> 0 Then gWS.Timeout = WasTimeOut
             WS_Error_Message = ex.Message
 
             iRetCode = -1

@@ -390,7 +390,7 @@ Partial Public Class Form1
         ' No arguments means a normal interactive start, which counts as success.
         If CommandLineArgs.Count = 0 Then Return True
 
-        If CommandLineArgs.Count = 4 And (CommandLineArgs(1).ToLower.Trim = "-autopilot") Then
+        If CommandLineArgs.Count = 4 AndAlso (CommandLineArgs(1).ToLower.Trim = "-autopilot") Then
             lblSystemType.Text = "P"
             SetTranTypeOptions()
             LoadPriorityINI()
@@ -683,7 +683,7 @@ Partial Public Class Form1
         If Not tFLG And lblSystemType.Text <> "P" Then
             ' The arguments are fixed by position: -terminalnum=, -autopos, -transsum=,
             ' -currency=, -privref=.
-            If CommandLineArgs.Count = 5 And (CommandLineArgs(1).ToLower.Trim = "-autopos") Then
+            If CommandLineArgs.Count = 5 AndAlso (CommandLineArgs(1).ToLower.Trim = "-autopos") Then
 
                 lblSystemType.Text = "A"
                 SetTranTypeOptions()

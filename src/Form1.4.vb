@@ -108,6 +108,8 @@ Partial Public Class Form1
 
             chkAllTranTypes.Checked = MyIniFile.GetKeyValue("GarbeRio", "EMV_AllTranTypes")
             cmbTranType.Enabled = chkAllTranTypes.Checked
+            ret_val = MyIniFile.GetKeyValue("GarbeRio", "Kiosk")
+            If ret_val <> "" Then chkKiosk.Checked = CBool(ret_val)
             Kiosk_Flg = chkKiosk.Checked
 
             ret_val = MyIniFile.GetKeyValue("GarbeRio", "UsePrinters")
@@ -393,7 +395,6 @@ Partial Public Class Form1
 
         ' FixNotes runs before the checkboxes are read, so the printed notes are the adjusted
         ' text.
-        Dim MyBmp As New Bitmap(800, 750)
 
         FixNotes(txtMNote.Text, txtCNote.Text)
 
@@ -412,7 +413,10 @@ Partial Public Class Form1
                     PictureBox3.Image = Nothing
 
                     Dim fs As New FileStream(FjpgF, FileMode.Open)
-                    Dim img As Image = Image.FromStream(fs)
+                    Dim img As Image
+                    Using srcImg As Image = Image.FromStream(fs)
+                        img = New Bitmap(srcImg)
+                    End Using
 
                     ' The stream is closed before File.Delete, because an open FileStream would
                     ' keep the file locked and the delete would throw.

@@ -559,9 +559,9 @@ Partial Public Class Form1
             endTime = Now()
             deltaTime = endTime.Subtract(startTime)
             lblTotalTS.Text = String.Format("Load Time : {0:00}:{1:00}:{2:00}", _
-                                            CInt(deltaTime.TotalHours), _
-                                            CInt(deltaTime.TotalMinutes) Mod 60, _
-                                            CInt(deltaTime.TotalSeconds) Mod 60)
+                                            CInt(Fix(deltaTime.TotalHours)), _
+                                            CInt(Fix(deltaTime.TotalMinutes)) Mod 60, _
+                                            CInt(Fix(deltaTime.TotalSeconds)) Mod 60)
 
             If sqlQuery <> "" Then FilterDBG()
 

@@ -40,7 +40,7 @@ Partial Public Class Form1
     Private Sub FilterDBG()
         Dim l As Integer = 0
 
-        If DataGridView2.RowCount < 1 Then Exit Sub
+        If DataGridView2.RowCount < 1 AndAlso (DS Is Nothing OrElse Not DS.Tables.Contains("Table")) Then Exit Sub
 
         DS.Tables("Table").DefaultView.RowFilter = sqlQuery
         DataGridView2.DataSource = DS.Tables("Table").DefaultView
@@ -581,6 +581,7 @@ AfterCheck:
 
 
             If Not ZipFile(zipFN_REQ, FN_REQ, "") Then
+                If File.Exists(LastReadLineF) AndAlso Not File.Exists(txtExternalFile.Text) Then File.Move(LastReadLineF, txtExternalFile.Text)
                 MultiTransFN = "המערכת לא הצליחה לייצר קובץ נתונים" & vbCrLf & "נסה שוב" & vbCrLf & "במידבה והתופעה ממשיכה נא פנה לתמיכה"
                 zMsg(MultiTransFN, "OK", "", Color.Red, Color.Yellow, True)
                 Exit Sub
@@ -755,13 +756,13 @@ AfterCheck:
                 MultiTransResultsForm.lbFAIL.SelectedIndex = -1
                 MultiTransResultsForm.lbOK.SelectedIndex = -1
 
-                ITEMS = MultiTransOK.Split(vbCr)
+                ITEMS = MultiTransOK.Split(New String() {vbCrLf}, StringSplitOptions.None)
                 For i = 0 To ITEMS.Length - 1
                     LastReadLineF = ITEMS(i)
                     MultiTransResultsForm.lbOK.Items.Add(LastReadLineF)
                 Next
 
-                ITEMS = MultiTransFail.Split(vbCr)
+                ITEMS = MultiTransFail.Split(New String() {vbCrLf}, StringSplitOptions.None)
                 For i = 0 To ITEMS.Length - 1
                     LastReadLineF = ITEMS(i)
                     MultiTransResultsForm.lbFAIL.Items.Add(LastReadLineF)
@@ -796,6 +797,7 @@ AfterCheck:
             End If
 
         Catch ex As Exception
+            If Not File.Exists(AccountIT_TransID_File) AndAlso File.Exists(LastReadLineF) AndAlso Not File.Exists(txtExternalFile.Text) Then File.Move(LastReadLineF, txtExternalFile.Text)
             MultiTransFN = "שגיאת מערכת" & vbCrLf & ex.Message
             zMsg(MultiTransFN, "OK", "", Color.Red, Color.Yellow, True)
         End Try

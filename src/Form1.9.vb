@@ -29,9 +29,9 @@ Partial Public Class Form1
     Private Sub lblInvSys_MouseHover(sender As Object, e As EventArgs) Handles lblInvSys.MouseHover
         Dim sTip As String = ""
         sTip = ezCountUserID & vbCrLf & ezCountAPIID
-        ' Each hover creates another ToolTip owned by components, so it is disposed with the
+        ' One ToolTip owned by components is kept between hovers, so it is disposed with the
         ' form's container.
-        Dim toolTip1 As New ToolTip(components)
+        Static toolTip1 As New ToolTip(components)
         toolTip1.SetToolTip(lblInvSys, sTip)
     End Sub
 
@@ -123,6 +123,7 @@ Partial Public Class Form1
             End If
         Catch ex As Exception
             sErr = ex.Message
+            zMsg("ארעה תקלה" & vbCrLf & sErr, "OK", "", Color.Red, Color.Yellow, True)
         End Try
     End Sub
 
@@ -152,7 +153,7 @@ Partial Public Class Form1
     Private Sub btnShowINI_Click(sender As Object, e As EventArgs)
         Dim FileName As String = PrivateINI
         CryptoStuff.DecryptFile(INIpassword, FileName, FileName & ".DEC")
-        If File.Exists(FileName & ".DEC") Then Shell("Notepad.exe " & FileName & ".DEC", AppWinStyle.NormalNoFocus, False)
+        If File.Exists(FileName & ".DEC") Then Shell("Notepad.exe " & FileName & ".DEC", AppWinStyle.NormalNoFocus, True)
         File.Delete(FileName & ".DEC")
     End Sub
 

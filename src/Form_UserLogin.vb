@@ -70,6 +70,7 @@ Public Class Form_UserLogin
                     Form1.cmbTerminalsList.SelectedIndex = i
                     bStayAliveAfterExit = True
                     Me.Close()
+                    Exit For
                 End If
             Next
         Else

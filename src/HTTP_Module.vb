@@ -84,10 +84,10 @@ Module HTTP_Module
     End Sub
     Public Function HTTP_DownloadFile(ByVal RemoteFilePath As String, ByVal LocalFilePath As String, ByVal Username As String, ByVal Password As String, ByVal ShowUI As Boolean, ByVal Msg As String, ByVal BackGroundColor As Color, ByVal ButtonColor As Color) As Boolean
 
-        Dim response As Net.WebResponse
+        Dim response As Net.WebResponse = Nothing
         Dim request As Net.WebRequest
-        Dim reader As Stream
-        Dim writer As Stream
+        Dim reader As Stream = Nothing
+        Dim writer As Stream = Nothing
 
         Dim n As Long, size As Long
         Dim bytesBuffer(1023) As Byte
@@ -107,7 +107,7 @@ Module HTTP_Module
             response = request.GetResponse()
             size = 0
             If ShowUI = True Then
-                pBar.Maximum = response.ContentLength
+                If response.ContentLength >= 0 AndAlso response.ContentLength <= Integer.MaxValue Then pBar.Maximum = response.ContentLength
                 Application.DoEvents()
             End If
 
@@ -140,6 +140,10 @@ Module HTTP_Module
         Catch ex As Exception
             __HTTP_ErrorMessage = ex.Message
             retval = False
+        Finally
+            If writer IsNot Nothing Then writer.Close()
+            If reader IsNot Nothing Then reader.Close()
+            If response IsNot Nothing Then response.Close()
         End Try
 
 
@@ -160,7 +164,13 @@ Module HTTP_Module
         If Username <> "" And Password <> "" Then request.Credentials = New NetworkCredential(Username, Password)
         request.AllowWriteStreamBuffering = True
         Dim reader As Stream = request.GetRequestStream()
-        Dim writer As New FileStream(LocalFilePath, FileMode.Open)
+        Dim writer As FileStream = Nothing
+        Try
+            writer = New FileStream(LocalFilePath, FileMode.Open, FileAccess.Read)
+        Catch
+            reader.Close()
+            Throw
+        End Try
         Dim bytesBuffer(1023) As Byte, bytesRead As Integer
         ' The first block is read before the loop so the loop test can use it. An empty file is
         ' sent as a PUT with no body.
@@ -203,7 +213,7 @@ Module HTTP_Module
             reader.Close()
             ' The server's reply is awaited here, so an HTTP error status shows up as a
             ' WebException.
-            request.GetResponse()
+            request.GetResponse().Close()
         Catch WEXP As System.Net.WebException
             __HTTP_ErrorMessage = WEXP.Message
             retval = False

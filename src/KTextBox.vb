@@ -66,6 +66,7 @@ Public Class KTextBox
     Private _mRegularExpression As String
     Private _mRegularExpressionErrMsg As String
     Private _mShowMsg As Boolean = True
+    Private _mToolTip As ToolTip
     ''' <summary>
     ''' Set by the Leave handler and the public setter; stays False until focus has left at least
     ''' once.
@@ -241,15 +242,24 @@ Public Class KTextBox
       Description("Calls to Show Controls Messages.."), _
       EditorBrowsable(EditorBrowsableState.Always)> _
     Public Sub PopupBalloon(ByVal _Message As String, Optional ByVal _TipIcon As System.Windows.Forms.ToolTipIcon = ToolTipIcon.Info, Optional ByVal _TipTitle As String = "Input Validation Error..!!")
-        ' A new ToolTip is created per call; the balloon appears 20 px right of and 62 px above
-        ' the control's origin and closes after 2000 ms.
-        Dim toolTip1 As New ToolTip()
+        ' One ToolTip is created on first use and reused; the balloon appears 20 px right of and
+        ' 62 px above the control's origin and closes after 2000 ms.
+        If _mToolTip Is Nothing Then _mToolTip = New ToolTip()
+        Dim toolTip1 As ToolTip = _mToolTip
         toolTip1.IsBalloon = True
         toolTip1.ToolTipTitle = _TipTitle
         toolTip1.ToolTipIcon = _TipIcon
         toolTip1.UseAnimation = True
         toolTip1.UseFading = True
         toolTip1.Show(_Message, Me, 20, -62, 2000)
+    End Sub
+
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso _mToolTip IsNot Nothing Then
+            _mToolTip.Dispose()
+            _mToolTip = Nothing
+        End If
+        MyBase.Dispose(disposing)
     End Sub
 
 #End Region
@@ -376,9 +386,8 @@ Public Class KTextBox
                 End If
 
             Case KTB_INPUTTYPES_SETTINGS.Currency
-                ' Optional leading '-' then digits and dots; the number of dots is limited only by
-                ' the keypress filter.
-                REGEX = New Regex("^-[0-9\.]+$|^[0-9\.]+$")
+                ' Optional leading '-' then digits with at most one dot.
+                REGEX = New Regex("^-?([0-9]+\.?[0-9]*|\.[0-9]+)$")
                 If Not REGEX.IsMatch(_TEXT_BOX.Text) Then
                     If _mShowMsg Then PopupBalloon("Currency Expected..!!", ToolTipIcon.Error)
                     RaiseEvent OnVaidationError("Currency Expected..!!")
@@ -388,8 +397,8 @@ Public Class KTextBox
                 End If
 
             Case KTB_INPUTTYPES_SETTINGS.PhoneNumber
-                ' Digits, parentheses, '+' and '-' only; spaces fail.
-                REGEX = New Regex("^[0-9()+\-]+$")
+                ' Digits, parentheses, '+', '-' and spaces only.
+                REGEX = New Regex("^[0-9()+\- ]+$")
                 If Not REGEX.IsMatch(_TEXT_BOX.Text) Then
                     If _mShowMsg Then PopupBalloon("Phone Number Expected..!!", ToolTipIcon.Error)
                     RaiseEvent OnVaidationError("Phone Number Expected..!!")

@@ -67,6 +67,10 @@ Module Module1
 
             GUID = ""
 
+        ElseIf RemoveDash Then
+
+            GUID = Replace(GUID, "-", "")
+
         End If
 
         Return GUID

@@ -67,11 +67,11 @@ Public Class QueryForm
         End If
 
         If txtSumStart.Text.Length > 0 Then
-            sqlQuery = sqlQuery & "TransSum>='" & SqlText(txtSumStart.Text) & "' and "
+            sqlQuery = sqlQuery & "TransSum>='" & Decimal.Parse(txtSumStart.Text, Globalization.NumberStyles.Currency).ToString(Globalization.CultureInfo.InvariantCulture) & "' and "
         End If
 
         If txtSumEnd.Text.Length > 0 Then
-            sqlQuery = sqlQuery & "TransSum<='" & SqlText(txtSumEnd.Text) & "' and "
+            sqlQuery = sqlQuery & "TransSum<='" & Decimal.Parse(txtSumEnd.Text, Globalization.NumberStyles.Currency).ToString(Globalization.CultureInfo.InvariantCulture) & "' and "
         End If
 
 

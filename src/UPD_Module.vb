@@ -39,7 +39,7 @@ Module UPD_Module
         End If
 
         '--- Download Update Files
-        Res = DownloadUpdate(True)
+        Res = DownloadUpdate(QuietMode)
         If Not Res Then Exit Sub
 
         If Not QuietMode Then
@@ -102,6 +102,7 @@ Module UPD_Module
             End If
         Catch ex As Exception
             If File.Exists(pNewVersionInfoFN) Then File.Delete(pNewVersionInfoFN)
+            If File.Exists(AppPath & "\Chk4Update.txt") Then File.Delete(AppPath & "\Chk4Update.txt")
             fStr = ex.Message
             Return False
         End Try
@@ -153,9 +154,10 @@ Module UPD_Module
     Private Function DownloadUpdate(QuietMode As Boolean) As Boolean
         Dim Res As Boolean = False
         Dim msg As String = ""
+        Dim DispForm As Form = Nothing
         Try
 #Region "Add Download Message Screen"
-            Dim DispForm As New Form
+            DispForm = New Form
             DispForm.TopMost = True
             DispForm.Size = New Size(500, 250)
             DispForm.StartPosition = FormStartPosition.CenterScreen
@@ -218,6 +220,7 @@ Module UPD_Module
             End If
         Catch ex As Exception
             Res = False
+            If DispForm IsNot Nothing AndAlso Not DispForm.IsDisposed Then DispForm.Close()
             If Not QuietMode Then
                 msg = "שגיאה בהורדת עידכון" & vbCrLf &
                       ex.Message

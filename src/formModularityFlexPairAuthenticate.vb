@@ -236,9 +236,14 @@ Public Class formModularityFlexPairAuthenticate
             Refresh()
             Enabled = False
 
-            Response = gWS.OBMENO_mFlex_GetMerchantInfo(txt_TerminalNum4Flex.Text, lbl_TerminalPassword4Flex.Text, txt_TerminalID.Text, TerminalNum, AdditionalFieldsValue1, AdditionalFieldsValue2, AdditionalFieldsValue3, AdditionalFieldsValue4, AdditionalFieldsValue5)
-
-            Enabled = True
+            Try
+                Response = gWS.OBMENO_mFlex_GetMerchantInfo(txt_TerminalNum4Flex.Text, lbl_TerminalPassword4Flex.Text, txt_TerminalID.Text, TerminalNum, AdditionalFieldsValue1, AdditionalFieldsValue2, AdditionalFieldsValue3, AdditionalFieldsValue4, AdditionalFieldsValue5)
+            Catch ex As Exception
+                Response = -1
+                AdditionalFieldsValue5 = ex.Message
+            Finally
+                Enabled = True
+            End Try
 
             If Response = 0 Then
                 ' The service returns the terminal the pinpad is bound to. A different number

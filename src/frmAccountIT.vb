@@ -59,7 +59,7 @@ Public Class frmAccountIT
         '   אם לא נרשמה מחיר - אז זה או שמדובר בלקוח כללי (בשלילי) או שטעו בהקלדה
         If txtItemCode.Text = "" Then txtItemCode.Text = "0"
 
-        If txtItemQTY.Text = "" Then
+        If txtItemQTY.Text = "" Or Val(txtItemQTY.Text) = 0 Then
             ' Quantity defaults to 1, but this press still stops so the user sees the value. The
             ' next press goes on.
             txtItemQTY.Text = "1"
@@ -88,7 +88,9 @@ Public Class frmAccountIT
     ' Mono raises no Activated for a shown dialog; Shown is its first display.
     Private Sub frmAccountIT_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated, MyBase.Shown
         ' Load only shows the wait panel. The server lists are fetched here, once the form is on
-        ' screen, and only while a list is still empty.
+        ' screen, on the first activation only and only while a list is still empty.
+        If Loaded Then Exit Sub
+        Loaded = True
         Me.Refresh()
         If cmb_CustomersList.Items.Count = 0 Then GetCustomers()
         If cmb_CustomersList.Items.Count > 0 Then cmb_CustomersList.SelectedIndex = 0
@@ -97,12 +99,14 @@ Public Class frmAccountIT
         If cmb_ItemsList.Items.Count > 0 Then cmb_ItemsList.SelectedIndex = 0
 
         PanelWait(False)
-        ' This runs on every activation, so returning to this form from another window wipes the
-        ' entered customer and item fields.
+        ' This runs on the first activation only, so returning to this form from another window
+        ' keeps the entered customer and item fields.
         ClearFields("All")
     End Sub
     '================================================================================================
     Private Sub frmAccountIT_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' Each showing of the dialog loads again: the lists are fetched on its first activation.
+        Loaded = False
         ClearFields("All")
         Me.Refresh()
         lblMSG.Text = WarnMSG
@@ -284,9 +288,9 @@ Public Class frmAccountIT
         If txtItemPrice.Text = "" Then txtItemPrice.Text = "0"
         If txtItemQTY.Text = "" Then txtItemQTY.Text = "0"
 
-        ' For example, quantity 2 at price 12.50 gives 25. Text that is not numeric makes CDbl
-        ' throw.
-        LineTotal = CDbl(txtItemPrice.Text) * CDbl(txtItemQTY.Text)
+        ' For example, quantity 2 at price 12.50 gives 25. Text that is not numeric counts as
+        ' its leading number, or 0.
+        LineTotal = Val(txtItemPrice.Text) * Val(txtItemQTY.Text)
         txtLineTotal.Text = LineTotal
 
     End Sub

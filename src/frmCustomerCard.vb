@@ -442,6 +442,9 @@ Public Class frmCustomerCard
     ''' </summary>
     Private Sub chkDeleteCustomer_CheckedChanged(sender As Object, e As EventArgs) Handles chkDeleteCustomer.CheckedChanged
 
+        If Not chkDeleteCustomer.Checked Then
+            Exit Sub
+        End If
         ' The timer interval is 3000 ms, and Tick disarms the button.
         timerDeleteCustomer.Enabled = True
         btnDeleteCustomer.Enabled = True
@@ -532,8 +535,13 @@ Public Class frmCustomerCard
                 ' token is shown.
                 Case 923
                     s = gWS.OBMENO_TokenHandler(TerminalNum, TerminalPassword, 7, tmpToken, KtxtPAN.Text, "")
-                    KtxtPAN.Text = tmpToken
-                    KtxtPAN.Enabled = False
+                    If s = 0 Then
+                        KtxtPAN.Text = tmpToken
+                        KtxtPAN.Enabled = False
+                    Else
+                        s = gWS.OBMENO_GetErrorDescription(TerminalNum, TerminalPassword, t, s.ToString, tmpDesc)
+                        MsgBox("הפעולה נכשלה" & vbNewLine & tmpDesc, MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, "")
+                    End If
 
                 Case Else
                     s = gWS.OBMENO_GetErrorDescription(TerminalNum, TerminalPassword, t, s.ToString, tmpDesc)

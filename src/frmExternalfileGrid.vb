@@ -113,6 +113,7 @@ Public Class frmExternalfileGrid
         lbl_FixedClientsNum.Text = 0
         If File.Exists(inFN) Then
             sr = New StreamReader(inFN, System.Text.Encoding.Default, True)
+            Try
 
             Do While sr.Peek() <> -1
 
@@ -139,7 +140,9 @@ Public Class frmExternalfileGrid
 
                 dgv_FixedClients.Rows.Add(inArry)
             Loop
-            sr.Close()
+            Finally
+                sr.Close()
+            End Try
 
             SetFixedGridColumnsWidth()
 
@@ -213,6 +216,7 @@ Public Class frmExternalfileGrid
 
         Catch ex As Exception
             Dim msg As String = ex.Message
+            zMsg("שגיאה בשמירת נתוני לקוחות" & vbCrLf & msg, "OK", "", Color.Red, Color.Yellow, True)
         End Try
 
     End Sub
@@ -310,7 +314,7 @@ Public Class frmExternalfileGrid
         newLine = newLine & Me.txt_Phone.Text & ","
         newLine = newLine & Me.txt_Email.Text
         Dim inLine() As String = {}
-        inLine = Split(newLine, ",")
+        inLine = New String() {Me.txt_AccountNum.Text, Me.txt_FullName.Text, Me.txt_PAN.Text, Me.txt_Expiry.Text, Me.txt_CVV2.Text, Me.txt_ID.Text, Me.txt_Phone.Text, Me.txt_Email.Text}
         If Me.lbl_FixedRecType.Text = "לקוח חדש" Then
             Dim RowCount As Integer = Me.dgv_FixedClients.RowCount - 1
             rc = 0
@@ -433,6 +437,7 @@ Public Class frmExternalfileGrid
             Dim sr As StreamReader
             sr = New StreamReader(inFN, System.Text.Encoding.Default)
             Dim inLine As String = ""
+            Try
 
             Do While sr.Peek() <> -1
 
@@ -441,7 +446,9 @@ Public Class frmExternalfileGrid
                 dgv_Input.Rows.Add(inArry)
 
             Loop
-            sr.Close()
+            Finally
+                sr.Close()
+            End Try
 
             lbl_InputFN.Text = inFN
             lbl_InputRecords.Text = dgv_Input.Rows.Count
@@ -552,7 +559,7 @@ Public Class frmExternalfileGrid
         If NotFound <> "" Then
             msg = "להלן רשימת שגויים שלא נמצאו" & vbCrLf & vbCrLf
             msg = msg & NotFound
-            MsgBox(msg, vbCritical + vbQuestion + vbMsgBoxRight + vbMsgBoxRtlReading, "")
+            MsgBox(msg, vbCritical + vbMsgBoxRight + vbMsgBoxRtlReading, "")
         End If
     End Sub
 

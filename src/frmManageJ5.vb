@@ -387,7 +387,8 @@ Public Class frmManageJ5
                       "OK", "", Color.Red, Color.Yellow)
 
             ' When the hold fails, the token just created is deleted and the edit is cancelled.
-            ' This way no new token is left without a saved row.
+            ' This way no new token is left without a saved row. A token already saved with the row is kept.
+            If lbl_FixedRecType.Text = "פרטי עסקה חדשה" OrElse CStr(dgv_J5Trans.Item("Token", dgv_J5Trans.CurrentRow.Index).Value) <> Token Then
             RetCode = gWS.OBMENO_TokenHandler(lbl_TerminalNum.Text, lbl_Password.Text, 0, Token, txt_PAN.Text, "")
 
             If RetCode = 0 Then
@@ -400,6 +401,7 @@ Public Class frmManageJ5
                 Call zMsg("מחיקת הטוקן נכשלה" & vbCrLf &
                             msg,
                             "OK", "")
+            End If
             End If
 
             CancelChanges()
@@ -520,6 +522,7 @@ Public Class frmManageJ5
 
         Catch ex As Exception
             s = ex.Message
+            Call zMsg(s, "OK", "", Color.Red, Color.Yellow)
         End Try
     End Sub
 
@@ -594,6 +597,8 @@ Public Class frmManageJ5
         txt_AuthSum.Text = dgv_J5Trans.Item("ApprovalSum", dgv_J5Trans.CurrentRow.Index).Value
         txt_ApprovalCode.Text = dgv_J5Trans.Item("ApprovalCode", dgv_J5Trans.CurrentRow.Index).Value
         txt_UID.Text = dgv_J5Trans.Item("UID", dgv_J5Trans.CurrentRow.Index).Value
+        cmb_CreditType.Text = CStr(dgv_J5Trans.Item("CreditType", dgv_J5Trans.CurrentRow.Index).Value)
+        cmb_TransType.Text = CStr(dgv_J5Trans.Item("TranType", dgv_J5Trans.CurrentRow.Index).Value)
 
         ' PAN and CVV2 have no column in the file, so they are cleared rather than left over from
         ' the previous row.
@@ -634,8 +639,9 @@ Public Class frmManageJ5
             Exit Sub
         End If
 
-        ' The row is selected first, then scrolled to, so the last row is both current and
-        ' visible.
+        ' The row is made current and selected first, then scrolled to, so the last row is both
+        ' current and visible.
+        dgv_J5Trans.CurrentCell = dgv_J5Trans.Item("FullName", dgv_J5Trans.RowCount - 1)
         dgv_J5Trans.Rows(dgv_J5Trans.RowCount - 1).Selected = True
         dgv_J5Trans.FirstDisplayedScrollingRowIndex = dgv_J5Trans.RowCount - 1
     End Sub
@@ -777,6 +783,7 @@ Public Class frmManageJ5
 
         Catch ex As Exception
             rr = ex.Message
+            Call zMsg(rr, "OK", "", Color.Red, Color.Yellow)
         End Try
 
 
@@ -912,6 +919,7 @@ Public Class frmManageJ5
 
         Catch ex As Exception
             rr = ex.Message
+            Call zMsg(rr, "OK", "", Color.Red, Color.Yellow)
         End Try
 
 

@@ -41,12 +41,13 @@ Module zExport2Excel
                 Dim IsDate As Boolean
                 For RC = 0 To rows
                     For CC = 0 To cols
+                        If DGV(CC, RC).Value Is Nothing Then Continue For
                         CT = DGV(CC, RC).Value.GetType
                         IsDate = (CT Is GetType(Date))
                         If IsDate Then
                             Errstr = CStr(DGV(CC, RC).Value)
                             ws.Cells(RC + 2, CC + 1).Value = DGV(CC, RC).Value
-                            If Errstr.Length = 10 Then
+                            If CDate(DGV(CC, RC).Value).TimeOfDay = TimeSpan.Zero Then
                                 ws.Cells(RC + 2, CC + 1).Style.Numberformat.Format = "dd/MM/yyyy"
                             Else
                                 ws.Cells(RC + 2, CC + 1).Style.Numberformat.Format = "dd/MM/yyyy hh:mm:ss"
@@ -66,7 +67,7 @@ Module zExport2Excel
                                     If IsDate Then
                                         ws.Cells(RC + 2, CC + 1).Value = DGV(CC, RC).Value
                                     Else
-                                        IsDate = (CT Is GetType(Long))
+                                        IsDate = (CT Is GetType(Long) OrElse CT Is GetType(Decimal) OrElse CT Is GetType(Short) OrElse CT Is GetType(Byte))
                                         If IsDate Then
                                             ws.Cells(RC + 2, CC + 1).Value = DGV(CC, RC).Value
                                         Else
@@ -123,6 +124,7 @@ Module zExport2Excel
         Dim oExcelKey As RegistryKey = oClassesRoot.OpenSubKey(dotName)
         oClassesRoot.Close()
         If oExcelKey IsNot Nothing Then
+            oExcelKey.Close()
             Return True
         End If
         Return False

@@ -83,13 +83,13 @@ Public Class CommandLineTests
         End Try
     End Sub
 
-    ''' <summary>Job 30: several lines go as one batch; each line gets its answer, a bad card its decline.</summary>
+    ''' <summary>Job 30: several lines go as one batch; each line gets its answer, a bad card its decline, a blank line none.</summary>
     <Fact>
     Public Sub Autopilot_MultiLine_AnswersEachLine()
         Dim home As String = Caller.NewHome()
         Dim inFN As String = Path.Combine(home, "in.txt")
         Dim outFN As String = Path.Combine(home, "out.txt")
-        File.WriteAllText(inFN, "B4111111111111112T1230C1250D011150I100XBAD" & vbCrLf &
+        File.WriteAllText(inFN, "B4111111111111112T1230C1250D011150I100XBAD" & vbCrLf & vbCrLf &
                                 "B4580000000000000T1230C2000D511150I100XM2" & vbCrLf)
         Using c As Caller = Caller.Start(home, "-terminalnum=" & Demo, "-autopilot", inFN, outFN)
             Assert.True(c.Exited(90), "still running")
@@ -126,7 +126,7 @@ Public Class CommandLineTests
         End Using
     End Sub
 
-    ''' <summary>Jobs 31, 29: a terminal not in the list (no licence: only the demo) and a credit type the autopilot refuses answer -901.</summary>
+    ''' <summary>Jobs 31, 29: a terminal not in the list (no licence: only the demo), a lone argument and a credit type the autopilot refuses answer -901.</summary>
     <Fact>
     Public Sub ParameterErrors_Answer901()
         Dim home As String = Caller.NewHome()
@@ -134,6 +134,11 @@ Public Class CommandLineTests
             Assert.True(c.AnswerMsg(), "no error message")
             Assert.StartsWith("-901", File.ReadAllText(Path.Combine(c.Work, "TransResult.txt")))
             Assert.StartsWith("-901", File.ReadAllText(Path.Combine(c.Work, "Int_OT.txt")))
+        End Using
+        File.Delete(Path.Combine(home, "My GarbeRio", "TransResult.txt"))
+        Using c As Caller = Caller.Start(home, "-terminalnum=" & Demo)
+            Assert.True(c.AnswerMsg(), "no error message")
+            Assert.StartsWith("-901", File.ReadAllText(Path.Combine(c.Work, "TransResult.txt")))
         End Using
         Dim inFN As String = Path.Combine(home, "in.txt")
         Dim outFN As String = Path.Combine(home, "out.txt")

@@ -82,6 +82,7 @@ Public Class SystemTests
                        f.TabControl1.SelectedTab = Page("Settings")
                        f.txtMerchantName.Text = "Test Shop"
                        f.chkCVV2.Checked = False
+                       f.chkKiosk.Checked = True
                        f.btnSave.PerformClick()
                    End Sub)
             Dim text As String = File.ReadAllText(Ini())
@@ -90,9 +91,11 @@ Public Class SystemTests
             UI.Run(Sub()
                        f.txtMerchantName.Text = "changed"
                        f.chkCVV2.Checked = True
+                       f.chkKiosk.Checked = False
                        f.btnReLoad.PerformClick()
                        Assert.Equal("Test Shop", f.txtMerchantName.Text)
                        Assert.False(f.chkCVV2.Checked)
+                       Assert.True(f.chkKiosk.Checked)
                    End Sub)
             File.WriteAllText(Ini(), text.Replace("CVV2=False", "CVV2=maybe"))
             Assert.Contains("טעינת ההגדרות נכשלה", Says(Sub() f.btnReLoad.PerformClick()))
@@ -101,6 +104,7 @@ Public Class SystemTests
             UI.Run(Sub()
                        f.txtMerchantName.Text = ""
                        f.chkCVV2.Checked = True
+                       f.chkKiosk.Checked = False
                        f.TabControl1.SelectedTab = Page("EMV")
                    End Sub)
         End Try

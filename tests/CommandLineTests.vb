@@ -1,7 +1,7 @@
 Imports System.Diagnostics
 
 ''' <summary>
-''' Jobs 29-32: the command-line modes as their callers run them: GarbeRio.exe as a child process
+''' The command-line modes as their callers run them: GarbeRio.exe as a child process
 ''' with the arguments and input files made here, its answers read from the files it leaves. The
 ''' card is typed, buttons clicked and message boxes answered with xdotool.
 ''' </summary>
@@ -10,7 +10,7 @@ Public Class CommandLineTests
     Const Demo As String = "0882549013"
     Const Track As String = ";4111111111111111=30121010000000000000?"
 
-    ''' <summary>Job 29: a J4 line with its card runs by itself; answer, slips beside it. Credit type 3 is immediate debit.</summary>
+    ''' <summary>A J4 line with its card runs by itself; answer, slips beside it. Credit type 3 is immediate debit.</summary>
     <Fact>
     Public Sub Autopilot_OneLine_AnswersWithSlipsBeside()
         Dim home As String = Caller.NewHome()
@@ -32,7 +32,7 @@ Public Class CommandLineTests
         End Using
     End Sub
 
-    ''' <summary>Job 29: J2 (card check) answers with the card's token after the record, and keeps no slips.</summary>
+    ''' <summary>J2 (card check) answers with the card's token after the record, and keeps no slips.</summary>
     <Fact>
     Public Sub Autopilot_J2_AnswersWithToken()
         Dim home As String = Caller.NewHome()
@@ -49,7 +49,7 @@ Public Class CommandLineTests
         End Using
     End Sub
 
-    ''' <summary>Job 29: the cancel button answers 010, X up to character 119, then the reference.</summary>
+    ''' <summary>The cancel button answers 010, X up to character 119, then the reference.</summary>
     <Fact>
     Public Sub Autopilot_Cancel_Answers010()
         Dim home As String = Caller.NewHome()
@@ -66,7 +66,7 @@ Public Class CommandLineTests
         End Using
     End Sub
 
-    ''' <summary>Job 29: closing the autopilot window without an answer leaves the abort answer.</summary>
+    ''' <summary>Closing the autopilot window without an answer leaves the abort answer.</summary>
     <Fact>
     Public Sub Autopilot_Close_AnswersAbort()
         Dim f As Global.GarbeRio.Form1 = Program.Main()
@@ -83,7 +83,7 @@ Public Class CommandLineTests
         End Try
     End Sub
 
-    ''' <summary>Job 30: several lines go as one batch; each line gets its answer, a bad card its decline, a blank line none.</summary>
+    ''' <summary>Several lines go as one batch; each line gets its answer, a bad card its decline, a blank line none.</summary>
     <Fact>
     Public Sub Autopilot_MultiLine_AnswersEachLine()
         Dim home As String = Caller.NewHome()
@@ -102,7 +102,7 @@ Public Class CommandLineTests
         End Using
     End Sub
 
-    ''' <summary>Job 31: a minus sign makes a refund, even with refunds off in the settings; the card typed, the answer in TransResult.txt and Int_OT.txt.</summary>
+    ''' <summary>A minus sign makes a refund, even with refunds off in the settings; the card typed, the answer in TransResult.txt and Int_OT.txt.</summary>
     <Fact>
     Public Sub AutoPOS_Refund_AnswersInWorkFolder()
         Dim home As String = Caller.NewHome()
@@ -126,7 +126,7 @@ Public Class CommandLineTests
         End Using
     End Sub
 
-    ''' <summary>Jobs 31, 29: a terminal not in the list (no licence: only the demo), a lone argument and a credit type the autopilot refuses answer -901.</summary>
+    ''' <summary>A terminal not in the list (no licence: only the demo), a lone argument and a credit type the autopilot refuses answer -901.</summary>
     <Fact>
     Public Sub ParameterErrors_Answer901()
         Dim home As String = Caller.NewHome()
@@ -151,7 +151,7 @@ Public Class CommandLineTests
         End Using
     End Sub
 
-    ''' <summary>Job 32: with DosPOS.TXT the card reader's track goes to the gateway; Escape answers the user exit.</summary>
+    ''' <summary>With DosPOS.TXT the card reader's track goes to the gateway; Escape answers the user exit.</summary>
     <Fact>
     Public Sub DosPOS_TrackAnswers_EscapeExits()
         Dim flag As String = Path.Combine(Caller.AppDir, "DosPOS.TXT")

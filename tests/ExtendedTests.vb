@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>Shared steps of the Extended tab's tests (jobs 21-26).</summary>
+''' <summary>Shared steps of the Extended tab's tests.</summary>
 Public Module ExtendedSteps
 
     ''' <summary>Selects the Extended tab and one of its pages.</summary>
@@ -69,7 +69,7 @@ Public Module ExtendedSteps
 
 End Module
 
-''' <summary>Job 21: tokens on the Extended tab, and the cleaning of old tokens.</summary>
+''' <summary>Tokens on the Extended tab, and the cleaning of old tokens.</summary>
 Public Class TokenTests
     Const PAN As String = "4580458045804580"
     Const NEWPAN As String = "4111111111111111"
@@ -197,7 +197,7 @@ Public Class TokenTests
     End Sub
 End Class
 
-''' <summary>Job 22: J5 holds (frmManageJ5): token, hold, save, reload, full number, capture, release.</summary>
+''' <summary>J5 holds (frmManageJ5): token, hold, save, reload, full number, capture, release.</summary>
 Public Class J5Tests
     Private ReadOnly J5File As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "My GarbeRio", "GarbeRio_J5_Trans.CSV")
 
@@ -329,7 +329,7 @@ Public Class J5Tests
     End Sub
 End Class
 
-''' <summary>Job 24: the multi-transaction file: load, edit a line, send (loop and HOK), results, retry file.</summary>
+''' <summary>The multi-transaction file: load, edit a line, send (loop and HOK), results, retry file.</summary>
 Public Class MultiFileTests
     Private ReadOnly Dir As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "files24")
 
@@ -485,7 +485,7 @@ Public Class MultiFileTests
     End Sub
 End Class
 
-''' <summary>Job 23: standing order setup (HOK_Init) into a new or an existing 20-field HOK file.</summary>
+''' <summary>Standing order setup (HOK_Init) into a new or an existing 20-field HOK file.</summary>
 Public Class HokSetupTests
     Private Function AddLine(f As Global.GarbeRio.Form1, pan As String, expiry As String, sum As String, ref As String) As String
         ClearMessages()
@@ -560,7 +560,7 @@ Public Class HokSetupTests
     End Sub
 End Class
 
-''' <summary>Job 25: fixed clients (encrypted card data), a charge file matched to them, its .REQ, Excel out and in.</summary>
+''' <summary>Fixed clients (encrypted card data), a charge file matched to them, its .REQ, Excel out and in.</summary>
 Public Class ExternalFileTests
     Private ReadOnly Work As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "My GarbeRio")
 
@@ -668,7 +668,7 @@ Public Class ExternalFileTests
     End Sub
 End Class
 
-''' <summary>Job 26: the customer card (debug mode's customers tab): token and J5 approval.</summary>
+''' <summary>The customer card (debug mode's customers tab): token and J5 approval.</summary>
 Public Class CustomerCardTests
     <Fact>
     Public Sub Customer_TokenAndJ5Approval()

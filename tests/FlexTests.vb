@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-''' <summary>Steps shared by the FLEX, SelfPay and invoice tests (job 27, job 28, the invoice of job 16).</summary>
+''' <summary>Steps shared by the FLEX, SelfPay and invoice tests.</summary>
 Public Module PayJobSteps
     Public Const TERMINAL As String = "0882549013"
 
@@ -44,7 +44,7 @@ Public Module PayJobSteps
     End Sub
 End Module
 
-''' <summary>Job 27: the FLEX pin pad - pairing, transactions full and simple, transmit, inquiry, reminder.</summary>
+''' <summary>The FLEX pin pad - pairing, transactions full and simple, transmit, inquiry, reminder.</summary>
 Public Class FlexTests
     Const PAD As String = "77"
 

@@ -1,4 +1,4 @@
-''' <summary>Job 16's tax invoice/receipt (btn_InvoiceReciept -> frmAccountIT) for the last sale. The demo terminal
+''' <summary>The tax invoice/receipt (btn_InvoiceReciept -> frmAccountIT) for the last sale. The demo terminal
 ''' may issue invoices by the program's own rule (terminal numbers starting with "0" skip the invoice licence).</summary>
 Public Class InvoiceTests
 

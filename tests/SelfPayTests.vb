@@ -1,4 +1,4 @@
-''' <summary>Job 28: the SelfPay module (FormSelfPay) - login, vouchers, batch from .xlsx, the paid voucher's note.</summary>
+''' <summary>The SelfPay module (FormSelfPay) - login, vouchers, batch from .xlsx, the paid voucher's note.</summary>
 Public Class SelfPayTests
 
     Private Shared Function Open(f As Global.GarbeRio.Form1) As Global.GarbeRio.FormSelfPay

@@ -1,7 +1,7 @@
 Imports System.Drawing.Printing
 Imports GarbeRio
 
-''' <summary>Shared steps of the Server DB tab's tests (jobs 17-20).</summary>
+''' <summary>Shared steps of the Server DB tab's tests.</summary>
 Public Module ServerDbSteps
     ''' <summary>A card-not-present charge from the EMV tab, as a user makes it; returns its TransID.</summary>
     Public Function Charge(f As Form1, sum As String, pan As String) As String
@@ -52,11 +52,11 @@ Public Module ServerDbSteps
     End Sub
 End Module
 
-''' <summary>Jobs 17-20: the Server DB tab on transactions the program made itself.</summary>
+''' <summary>The Server DB tab on transactions the program made itself.</summary>
 Public Class ServerDbTests
     Const VISA As String = "4580000000000000"
 
-    ''' <summary>Job 17: the load by date (presets, the joined date picker, a reversed range), the filter form, sums.</summary>
+    ''' <summary>The load by date (presets, the joined date picker, a reversed range), the filter form, sums.</summary>
     <Fact>
     Public Sub Load_ListsTheChargeWithDateFilterFormAndSums()
         Dim f As Form1 = Program.Main()
@@ -107,7 +107,7 @@ Public Class ServerDbTests
         End Try
     End Sub
 
-    ''' <summary>Job 18: the table to Excel (EPPlus, read back) and to the printer.</summary>
+    ''' <summary>The table to Excel (EPPlus, read back) and to the printer.</summary>
     <Fact>
     Public Sub PrintAndExport_TheTable()
         Dim f As Form1 = Program.Main()
@@ -177,7 +177,7 @@ Public Class ServerDbTests
         End Try
     End Sub
 
-    ''' <summary>Job 19: a row's slip, and its cancel (no, yes, then again on the cancelled row).</summary>
+    ''' <summary>A row's slip, and its cancel (no, yes, then again on the cancelled row).</summary>
     <Fact>
     Public Sub RetrieveSlipAndCancel_ARow()
         Dim f As Form1 = Program.Main()
@@ -214,7 +214,7 @@ Public Class ServerDbTests
         End Try
     End Sub
 
-    ''' <summary>Job 20: terminal transmit (settles the row; listed by the reference as typed into its box) and the last dump.</summary>
+    ''' <summary>Terminal transmit (settles the row; listed by the reference as typed into its box) and the last dump.</summary>
     <Fact>
     Public Sub Transmit_SettlesAndLastDumpIsRetrieved()
         Dim f As Form1 = Program.Main()

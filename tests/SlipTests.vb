@@ -1,4 +1,4 @@
-''' <summary>Job 16: the slips of the last transaction on the results tab.</summary>
+''' <summary>The slips of the last transaction on the results tab.</summary>
 Public Class SlipTests
 
     Private Function Sale(f As Global.GarbeRio.Form1) As DataRow

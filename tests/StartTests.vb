@@ -1,4 +1,4 @@
-''' <summary>Job 1: the start reaches the main window, every tab whole, with the terminal list, against the gateway stand-in.</summary>
+''' <summary>The start reaches the main window, every tab whole, with the terminal list, against the gateway stand-in.</summary>
 Public Class StartTests
     <Fact>
     Public Sub Start_ShowsMainWindowOnEmvTabWithDemoTerminal()

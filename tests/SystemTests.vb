@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports System.Threading
 Imports GarbeRio
 
-''' <summary>Jobs 1-10 (start and system) on the shared running program; what ends the program runs in a child process.</summary>
+''' <summary>Start and system on the shared running program; what ends the program runs in a child process.</summary>
 Public Class SystemTests
     Private ReadOnly f As Form1 = Program.Main()
 

@@ -51,7 +51,7 @@ Public Module CardForm
     End Function
 End Module
 
-''' <summary>Jobs 11-15: card transactions from the EMV tab, keyed and through the pin pad.</summary>
+''' <summary>Card transactions from the EMV tab, keyed and through the pin pad.</summary>
 Public Class TransactionTests
 
     <Fact>
@@ -139,7 +139,7 @@ Public Class TransactionTests
         End Try
     End Sub
 
-    ''' <summary>Job 12: refund after its confirmation; a forced sale needs an approval code; a referral asks for one and keeps the sale.</summary>
+    ''' <summary>Refund after its confirmation; a forced sale needs an approval code; a referral asks for one and keeps the sale.</summary>
     <Fact>
     Public Sub Refund_Forced_Referral()
         Dim f As Global.GarbeRio.Form1 = Program.Main()
@@ -196,7 +196,7 @@ Public Class TransactionTests
         Return Path.Combine(Global.GarbeRio.ZG_Module.AppPath, "stunnel", "stunnel.pid")
     End Function
 
-    ''' <summary>Job 13: attaching starts the tunnel; the pin pad's sale is read from its card and recorded on the gateway.</summary>
+    ''' <summary>Attaching starts the tunnel; the pin pad's sale is read from its card and recorded on the gateway.</summary>
     <Fact>
     Public Sub PinPad_Charge_IsRecordedOnTheGateway()
         Dim f As Global.GarbeRio.Form1 = Program.Main()
@@ -239,7 +239,7 @@ Public Class TransactionTests
         End Try
     End Sub
 
-    ''' <summary>Job 14: local parameter update, forced init, a port the pad does not answer on, delete PinPad.ini and locate.</summary>
+    ''' <summary>Local parameter update, forced init, a port the pad does not answer on, delete PinPad.ini and locate.</summary>
     <Fact>
     Public Sub PinPad_Transmit_Init_Delete_Locate()
         Dim f As Global.GarbeRio.Form1 = Program.Main()
@@ -280,7 +280,7 @@ Public Class TransactionTests
         End Try
     End Sub
 
-    ''' <summary>Job 15: cancel clears the form; the addendum remark is taken on OK and kept on Cancel; the card's name by its number.</summary>
+    ''' <summary>Cancel clears the form; the addendum remark is taken on OK and kept on Cancel; the card's name by its number.</summary>
     <Fact>
     Public Sub Cancel_Addendum_CardName()
         Dim f As Global.GarbeRio.Form1 = Program.Main()

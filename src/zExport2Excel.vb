@@ -38,13 +38,13 @@ Module zExport2Excel
                 ws.Row(1).Style.Fill.BackgroundColor.SetColor(Color.Yellow)
 
                 Dim CT As System.Type
-                Dim IsDate As Boolean
+                Dim TypeMatches As Boolean
                 For RC = 0 To rows
                     For CC = 0 To cols
                         If DGV(CC, RC).Value Is Nothing Then Continue For
                         CT = DGV(CC, RC).Value.GetType
-                        IsDate = (CT Is GetType(Date))
-                        If IsDate Then
+                        TypeMatches = (CT Is GetType(Date))
+                        If TypeMatches Then
                             Errstr = CStr(DGV(CC, RC).Value)
                             ws.Cells(RC + 2, CC + 1).Value = DGV(CC, RC).Value
                             If CDate(DGV(CC, RC).Value).TimeOfDay = TimeSpan.Zero Then
@@ -53,22 +53,22 @@ Module zExport2Excel
                                 ws.Cells(RC + 2, CC + 1).Style.Numberformat.Format = "dd/MM/yyyy hh:mm:ss"
                             End If
                         Else
-                            IsDate = (CT Is GetType(Single))
-                            If IsDate Then
+                            TypeMatches = (CT Is GetType(Single))
+                            If TypeMatches Then
                                 ws.Cells(RC + 2, CC + 1).Value = DGV(CC, RC).Value
                                 ws.Cells(RC + 2, CC + 1).Style.Numberformat.Format = "#,###,##0.00"
                             Else
-                                IsDate = (CT Is GetType(Double))
-                                If IsDate Then
+                                TypeMatches = (CT Is GetType(Double))
+                                If TypeMatches Then
                                     ws.Cells(RC + 2, CC + 1).Value = DGV(CC, RC).Value
                                     ws.Cells(RC + 2, CC + 1).Style.Numberformat.Format = "#,###,##0.00"
                                 Else
-                                    IsDate = (CT Is GetType(Int32))
-                                    If IsDate Then
+                                    TypeMatches = (CT Is GetType(Int32))
+                                    If TypeMatches Then
                                         ws.Cells(RC + 2, CC + 1).Value = DGV(CC, RC).Value
                                     Else
-                                        IsDate = (CT Is GetType(Long) OrElse CT Is GetType(Decimal) OrElse CT Is GetType(Short) OrElse CT Is GetType(Byte))
-                                        If IsDate Then
+                                        TypeMatches = (CT Is GetType(Long) OrElse CT Is GetType(Decimal) OrElse CT Is GetType(Short) OrElse CT Is GetType(Byte))
+                                        If TypeMatches Then
                                             ws.Cells(RC + 2, CC + 1).Value = DGV(CC, RC).Value
                                         Else
                                             ws.Cells(RC + 2, CC + 1).Value = DGV(CC, RC).Value.ToString.Replace("'", "")

@@ -374,12 +374,12 @@ Partial Public Class Form1
     Private Function ChkCommandLineParameters() As Boolean
         Dim MyArray() As String
         Dim ret As String = ""
-        Dim tempTerminalNUM As String = ""
-        Dim XX As Integer = -1
+        Dim tempParamValue As String = ""
+        Dim ItemIndex As Integer = -1
         Dim ZikuyFLG As Boolean = False
         Dim ErrFLG As Boolean = False
         Dim n As Integer = 0
-        Dim tFLG As Boolean = False
+        Dim ParamErrFLG As Boolean = False
 
         lblSystemType.Text = "N"
         ErrFLG = False
@@ -457,9 +457,9 @@ Partial Public Class Form1
             ' ErrFLG is preset True and is cleared only on a match. Matching by Contains picks the
             ' first list entry holding the number anywhere, so a short number can match a longer
             ' one.
-            For XX = 0 To cmbTerminalsList.Items.Count - 1
-                If cmbTerminalsList.Items.Item(XX).ToString.Contains(Priority_TerminalNum) Then
-                    cmbTerminalsList.SelectedIndex = XX
+            For ItemIndex = 0 To cmbTerminalsList.Items.Count - 1
+                If cmbTerminalsList.Items.Item(ItemIndex).ToString.Contains(Priority_TerminalNum) Then
+                    cmbTerminalsList.SelectedIndex = ItemIndex
                     ErrFLG = False
                     Exit For
                 End If
@@ -521,17 +521,17 @@ Partial Public Class Form1
 
                 ' D is read by position: chars 1-2 "51" mark a refund, char 3 the credit type,
                 ' char 4 the currency, chars 5-6 telephone ("50") or signature ("51").
-                tempTerminalNUM = Mid(pDprm, 1, 2)
-                If tempTerminalNUM = "51" Then
+                tempParamValue = Mid(pDprm, 1, 2)
+                If tempParamValue = "51" Then
                     chkEMV_Zikuy.Checked = True
                     PriorityZikuy = True
                 Else
                 End If
 
-                tempTerminalNUM = Mid(pDprm, 3, 1)
-                ' Credit-type digits with no case here set tFLG, and the function then fails at
+                tempParamValue = Mid(pDprm, 3, 1)
+                ' Credit-type digits with no case here set ParamErrFLG, and the function then fails at
                 ' the end.
-                Select Case tempTerminalNUM
+                Select Case tempParamValue
                     Case "1"
                         cmbCreditType.SelectedIndex = 0
                     Case "2"
@@ -539,40 +539,40 @@ Partial Public Class Form1
                     Case "3"
                         cmbCreditType.SelectedIndex = 3
                     Case "4"
-                        tFLG = True
+                        ParamErrFLG = True
                     Case "5"
-                        tFLG = True
+                        ParamErrFLG = True
                     Case "6"
                         cmbCreditType.SelectedIndex = 2
                     Case "7"
-                        tFLG = True
+                        ParamErrFLG = True
                     Case "8"
                         cmbCreditType.SelectedIndex = 1
                     Case "9"
-                        tFLG = True
+                        ParamErrFLG = True
                     Case Else
-                        tFLG = True
+                        ParamErrFLG = True
                 End Select
 
-                tempTerminalNUM = Mid(pDprm, 4, 1)
-                ' Only currency digits 1 and 2 are accepted. Any other digit sets tFLG.
-                Select Case tempTerminalNUM
+                tempParamValue = Mid(pDprm, 4, 1)
+                ' Only currency digits 1 and 2 are accepted. Any other digit sets ParamErrFLG.
+                Select Case tempParamValue
                     Case "0"
-                        tFLG = True
+                        ParamErrFLG = True
                     Case "1"
                         cmbCurrency.SelectedIndex = 0
                     Case "2"
                         cmbCurrency.SelectedIndex = 1
                     Case "4"
-                        tFLG = True
+                        ParamErrFLG = True
                     Case "8"
-                        tFLG = True
+                        ParamErrFLG = True
                     Case Else
-                        tFLG = True
+                        ParamErrFLG = True
                 End Select
 
-                tempTerminalNUM = Mid(pDprm, 5, 2)
-                Select Case tempTerminalNUM
+                tempParamValue = Mid(pDprm, 5, 2)
+                Select Case tempParamValue
                     Case "50"
                         ChkCNP_Telephone.Checked = True
                     Case "51"
@@ -617,27 +617,27 @@ Partial Public Class Form1
 
                 If pExpiry = "0000" Then
                 Else
-                    tempTerminalNUM = Mid(pExpiry, 1, 2)
-                    cmbEMV_ExpiryMonth.SelectedIndex = CInt(tempTerminalNUM) - 1
-                    tempTerminalNUM = Mid(pExpiry, 3, 2)
+                    tempParamValue = Mid(pExpiry, 1, 2)
+                    cmbEMV_ExpiryMonth.SelectedIndex = CInt(tempParamValue) - 1
+                    tempParamValue = Mid(pExpiry, 3, 2)
                     ' The year list must start at the current year. E.g. expiry "0927" in 2025
                     ' selects month index 8 and year index 2.
-                    cmbEMV_ExpiryYear.SelectedIndex = (2000 + CInt(tempTerminalNUM)) - Year(Now)
+                    cmbEMV_ExpiryYear.SelectedIndex = (2000 + CInt(tempParamValue)) - Year(Now)
                     cmbEMV_ExpiryMonth.Enabled = False
                     cmbEMV_ExpiryYear.Enabled = False
                 End If
 
                 ' C is in hundredths, e.g. "1250" shows "12.50".
-                tempTerminalNUM = Format((CDbl(pTransSUM) / 100), "#####0.00")
-                txtEMV_TransSum.Text = tempTerminalNUM
+                tempParamValue = Format((CDbl(pTransSUM) / 100), "#####0.00")
+                txtEMV_TransSum.Text = tempParamValue
                 txtEMV_TransSum.Enabled = False
 
-                tempTerminalNUM = ""
+                tempParamValue = ""
                 txtEMV_PrivRef.Text = pXprm
                 txtEMV_PrivRef.Enabled = False
                 txtEMV_PrivRef.RightToLeft = RightToLeft.No
 
-                tempTerminalNUM = ""
+                tempParamValue = ""
 
                 ' J = "2" overrides everything filled above: a 1.00 single regular charge, not a
                 ' refund, first currency, no PIN pad choice.
@@ -680,7 +680,7 @@ Partial Public Class Form1
 
         ' This is reached only outside autopilot. Any argument list that is neither the 4-argument
         ' autopilot form nor the 5-argument AutoPOS form ends as a parameter error.
-        If Not tFLG And lblSystemType.Text <> "P" Then
+        If Not ParamErrFLG And lblSystemType.Text <> "P" Then
             ' The arguments are fixed by position: -terminalnum=, -autopos, -transsum=,
             ' -currency=, -privref=.
             If CommandLineArgs.Count = 5 AndAlso (CommandLineArgs(1).ToLower.Trim = "-autopos") Then
@@ -701,60 +701,60 @@ Partial Public Class Form1
 
                 MyArray = CommandLineArgs(0).Split("=")
                 If MyArray(0).ToLower.Trim = "-terminalnum" Then
-                    tempTerminalNUM = MyArray(1).Trim
+                    tempParamValue = MyArray(1).Trim
                     chkLockTerminals.Enabled = False
 
                     ' FindString is a case-insensitive prefix match, unlike the Contains match
                     ' used in autopilot.
-                    XX = cmbTerminalsList.FindString(tempTerminalNUM)
+                    ItemIndex = cmbTerminalsList.FindString(tempParamValue)
 
-                    If XX = -1 Then
-                        tFLG = True
+                    If ItemIndex = -1 Then
+                        ParamErrFLG = True
                     Else
-                        cmbTerminalsList.SelectedIndex = XX
+                        cmbTerminalsList.SelectedIndex = ItemIndex
                     End If
                 Else
-                    tFLG = True
+                    ParamErrFLG = True
                 End If
 
                 MyArray = CommandLineArgs(2).Split("=")
                 If MyArray(0).ToLower.Trim = "-transsum" Then
-                    tempTerminalNUM = MyArray(1).Trim
+                    tempParamValue = MyArray(1).Trim
                     ' A minus sign anywhere in the sum marks a refund. E.g. "-12.50" fills "12.50"
                     ' with the refund box checked. The sum is used as typed, not divided by 100.
-                    If tempTerminalNUM.Contains("-") Then
+                    If tempParamValue.Contains("-") Then
                         ZikuyFLG = True
                         AutoPOS_Zikuy = True
                     End If
-                    tempTerminalNUM = tempTerminalNUM.Replace("-", "")
+                    tempParamValue = tempParamValue.Replace("-", "")
                     txtEMV_TransSum.Enabled = False
-                    txtEMV_TransSum.Text = tempTerminalNUM
+                    txtEMV_TransSum.Text = tempParamValue
                     If ZikuyFLG Then chkEMV_Zikuy.Checked = True
                 Else
-                    tFLG = True
+                    ParamErrFLG = True
                 End If
 
                 MyArray = CommandLineArgs(3).Split("=")
                 If MyArray(0).ToLower.Trim = "-currency" Then
-                    tempTerminalNUM = MyArray(1).Trim
-                    XX = cmbCurrency.FindString(tempTerminalNUM)
-                    If XX = -1 Then
-                        tFLG = True
+                    tempParamValue = MyArray(1).Trim
+                    ItemIndex = cmbCurrency.FindString(tempParamValue)
+                    If ItemIndex = -1 Then
+                        ParamErrFLG = True
                     Else
-                        cmbCurrency.SelectedIndex = XX
+                        cmbCurrency.SelectedIndex = ItemIndex
                     End If
                 Else
-                    tFLG = True
+                    ParamErrFLG = True
                 End If
 
                 MyArray = CommandLineArgs(4).Split("=")
                 If MyArray(0).ToLower.Trim = "-privref" Then
-                    tempTerminalNUM = MyArray(1).Trim
+                    tempParamValue = MyArray(1).Trim
                     ' Quotes are removed so a quoted reference with spaces arrives bare.
-                    tempTerminalNUM = tempTerminalNUM.Replace("""", "")
-                    txtEMV_PrivRef.Text = tempTerminalNUM
+                    tempParamValue = tempParamValue.Replace("""", "")
+                    txtEMV_PrivRef.Text = tempParamValue
                 Else
-                    tFLG = True
+                    ParamErrFLG = True
                 End If
 
                 AutoPOS_AnswerFN = Work_Folder & "\" & "TransResult.txt"
@@ -776,11 +776,11 @@ Partial Public Class Form1
                 txtEMV_PAN.Focus()
 
             Else
-                tFLG = True
+                ParamErrFLG = True
             End If
         End If
 
-        If tFLG Then
+        If ParamErrFLG Then
             ' Encoding.Default writes in the machine's ANSI code page, not UTF-8. The same -901
             ' line goes to both answer files so the caller sees the failure in whichever it reads.
             Using sw As New StreamWriter(AutoPOS_AnswerFN, False, System.Text.Encoding.Default)

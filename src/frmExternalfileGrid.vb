@@ -303,16 +303,6 @@ Public Class frmExternalfileGrid
             Exit Sub
         End If
 
-        Dim newLine As String
-        newLine = ""
-        newLine = newLine & Me.txt_AccountNum.Text & ","
-        newLine = newLine & Me.txt_FullName.Text & ","
-        newLine = newLine & Me.txt_PAN.Text & ","
-        newLine = newLine & Me.txt_Expiry.Text & ","
-        newLine = newLine & Me.txt_CVV2.Text & ","
-        newLine = newLine & Me.txt_ID.Text & ","
-        newLine = newLine & Me.txt_Phone.Text & ","
-        newLine = newLine & Me.txt_Email.Text
         Dim inLine() As String = {}
         inLine = New String() {Me.txt_AccountNum.Text, Me.txt_FullName.Text, Me.txt_PAN.Text, Me.txt_Expiry.Text, Me.txt_CVV2.Text, Me.txt_ID.Text, Me.txt_Phone.Text, Me.txt_Email.Text}
         If Me.lbl_FixedRecType.Text = "לקוח חדש" Then

@@ -430,12 +430,6 @@ NEXT_TNUM:
                         If DGV_EMV_HokLlines.Columns.Count > 7 Then DGV_EMV_HokLlines.Columns(7).HeaderText = "תעודת זהות"
                         If DGV_EMV_HokLlines.Columns.Count > 8 Then DGV_EMV_HokLlines.Columns(8).HeaderText = "מזהה שבא"
 
-                        If DGV_EMV_HokLlines.Columns.Count = 5 Then
-                            If DGV_EMV_HokLlines.Columns.Count > 5 Then DGV_EMV_HokLlines.Columns(5).Visible = False
-                            If DGV_EMV_HokLlines.Columns.Count > 6 Then DGV_EMV_HokLlines.Columns(6).Visible = False
-                            If DGV_EMV_HokLlines.Columns.Count > 7 Then DGV_EMV_HokLlines.Columns(7).Visible = False
-                        End If
-
                         For i = 0 To DGV_EMV_HokLlines.Rows.Count - 1
                             sMsg = DGV_EMV_HokLlines.Rows(i).Cells(2).Value.ToString.Trim
                             sMsg = Format(CDbl(sMsg), "######0.00")

@@ -45,7 +45,6 @@ Module zExport2Excel
                         CT = DGV(CC, RC).Value.GetType
                         TypeMatches = (CT Is GetType(Date))
                         If TypeMatches Then
-                            Errstr = CStr(DGV(CC, RC).Value)
                             ws.Cells(RC + 2, CC + 1).Value = DGV(CC, RC).Value
                             If CDate(DGV(CC, RC).Value).TimeOfDay = TimeSpan.Zero Then
                                 ws.Cells(RC + 2, CC + 1).Style.Numberformat.Format = "dd/MM/yyyy"

@@ -131,9 +131,6 @@ Module HTTP_Module
                 End If
             Loop
 
-            reader.Close()
-            writer.Close()
-
         Catch WEXP As System.Net.WebException
             __HTTP_ErrorMessage = WEXP.Message
             retval = False

@@ -306,7 +306,8 @@ Public Class SystemTests
                        Assert.Equal("Version notes", w.rtb_TextBox.Text.Trim())
                        w.btn_Close.PerformClick()
                    End Sub)
-            Assert.True(UI.WaitFor(Function() Not w.Visible, 10))
+            ' Hidden is not enough: Mono refuses a second ShowDialog until the first one's loop has returned.
+            Assert.True(UI.WaitFor(Function() Not w.Visible AndAlso Not w.Modal, 10))
             Assert.True(File.Exists("WhatsNew.RTF"))
             ' The first activation shows it too; "don't show again" removes the file.
             ' The flag is cleared in the same UI step as the activation, so a real Activated event in between cannot use it up.
@@ -462,12 +463,14 @@ Public Module Children
         Dim r As New Result With {.Dir = If(dir, TempDir())}
         Dim asm As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "GarbeRio.Tests.dll")
         Dim p As Process = Start("xunit.console.exe", """" & asm & """ -noshadow -method GarbeRio.Tests.SystemChildRuns." & name, r.Dir, True)
+        ' Read while waiting, so that a child that hangs while Mono exits is still ended after its time.
+        Dim output As Tasks.Task(Of String) = p.StandardOutput.ReadToEndAsync()
         Try
-            r.Output = p.StandardOutput.ReadToEnd()
             p.WaitForExit(120000)
         Finally
             If Not p.HasExited Then p.Kill()
         End Try
+        r.Output = If(output.Wait(10000), output.Result, "")
         r.Reached = File.Exists(Path.Combine(r.Dir, "reached"))
         Return r
     End Function

@@ -217,118 +217,128 @@ Partial Public Class Form1
                     Continue For
                 End If
 
-                ' transaction parameters
-                aStr = sLine(i).Split(",")
+                Try
+                    ' transaction parameters
+                    aStr = sLine(i).Split(",")
 
-                EX_Card_number = aStr(0).Trim
+                    EX_Card_number = aStr(0).Trim
 
-                ' Mid is 1-based, so this takes the last four characters. A 16-digit card gives
-                ' Mid(card, 13, 4). A card number shorter than four characters makes the start
-                ' position less than 1, so Mid throws and the run ends.
-                Dim CardSuffix As String = Mid(EX_Card_number, EX_Card_number.Length - 3, 4)
+                    ' Mid is 1-based, so this takes the last four characters. A 16-digit card gives
+                    ' Mid(card, 13, 4). A card number shorter than four characters makes the start
+                    ' position less than 1, so Mid throws and the line goes to the FAIL list.
+                    Dim CardSuffix As String = Mid(EX_Card_number, EX_Card_number.Length - 3, 4)
 
-                EX_expirationDate = Mid(aStr(1).Trim, 3, 2) & Mid(aStr(1).Trim, 1, 2)   ' Convert "1118" to "1811"
-                ' The implicit string-to-Double conversion uses the current culture. A non-numeric
-                ' amount throws and ends the run.
-                EX_Trans_Amount = aStr(2).Trim
-                EX_Param1 = aStr(3).Trim
-                EX_Param2 = aStr(4).Trim
+                    EX_expirationDate = Mid(aStr(1).Trim, 3, 2) & Mid(aStr(1).Trim, 1, 2)   ' Convert "1118" to "1811"
+                    ' The implicit string-to-Double conversion uses the current culture. A non-numeric
+                    ' amount throws, and the line goes to the FAIL list.
+                    EX_Trans_Amount = aStr(2).Trim
+                    EX_Param1 = aStr(3).Trim
+                    EX_Param2 = aStr(4).Trim
 
-                ' Every line needs at least five fields. Once a sixth field is present, the
-                ' seventh and eighth must be present too, or the index throws and the remaining
-                ' lines are not sent.
-                If aStr.Length > 5 Then
+                    ' Every line needs at least five fields. Once a sixth field is present, the
+                    ' seventh and eighth must be present too, or the index throws and the line goes
+                    ' to the FAIL list.
+                    If aStr.Length > 5 Then
 
-                    sMsg = aStr(5).Trim
-                    If sMsg = "" Then
-                        FailReasonNo = 0
-                    Else
-                        FailReasonNo = aStr(5).Trim
+                        sMsg = aStr(5).Trim
+                        If sMsg = "" Then
+                            FailReasonNo = 0
+                        Else
+                            FailReasonNo = aStr(5).Trim
+                        End If
+
+                        ORG_Param1 = aStr(6).Trim
+                        ORG_Param2 = aStr(7).Trim
+                    End If
+                    UID_Value = ""
+                    If aStr.Length > 8 Then
+                        UID_Value = aStr(8).Trim
                     End If
 
-                    ORG_Param1 = aStr(6).Trim
-                    ORG_Param2 = aStr(7).Trim
-                End If
-                UID_Value = ""
-                If aStr.Length > 8 Then
-                    UID_Value = aStr(8).Trim
-                End If
-
-                ' With no first parameter nothing is sent here. With one, "5" is sent, or "7,"
-                ' followed by the ninth field when that field is not empty.
-                If EX_Param1 = "" Then
-                    UID_Param_5 = ""
-                Else
-                    If UID_Value = "" Then
-                        UID_Param_5 = "5"
+                    ' With no first parameter nothing is sent here. With one, "5" is sent, or "7,"
+                    ' followed by the ninth field when that field is not empty.
+                    If EX_Param1 = "" Then
+                        UID_Param_5 = ""
                     Else
-                        UID_Param_5 = "7," + UID_Value
+                        If UID_Value = "" Then
+                            UID_Param_5 = "5"
+                        Else
+                            UID_Param_5 = "7," + UID_Value
+                        End If
                     End If
-                End If
 
-                sMsg = ""
-                ' Each line gets a new GUID, so no two charges in the batch share one.
-                MultiGUID = Local_GenerateGUID(True)
+                    sMsg = ""
+                    ' Each line gets a new GUID, so no two charges in the batch share one.
+                    MultiGUID = Local_GenerateGUID(True)
 
-                ' Zero or positive amounts are sent with "01" and negative amounts with "53".
-                If EX_Trans_Amount >= 0 Then
-                    Indicator = "01"
-                Else
-                    Indicator = "53"
-                End If
+                    ' Zero or positive amounts are sent with "01" and negative amounts with "53".
+                    If EX_Trans_Amount >= 0 Then
+                        Indicator = "01"
+                    Else
+                        Indicator = "53"
+                    End If
 
-                TransPos = 1
-                RestoreRowTotal = 0
-                RestoreRowType = "50"
-                RestoreRowKodMatbea = 376
+                    TransPos = 1
+                    RestoreRowTotal = 0
+                    RestoreRowType = "50"
+                    RestoreRowKodMatbea = 376
 
-                sMsg = ""
+                    sMsg = ""
 
-                answer = gWS.OBMENO_AshEMV_CNP_Transaction(TerminalNum, TerminalPassword,
-                                                 MultiGUID, 0, EX_Card_number, EX_expirationDate, EX_Trans_Amount,
-                                                 ORG_Param1, ORG_Param2,
-                                                 EX_Param1,
-                                                 TransLimit, RestoreRowTotal, RestoreRowType, RestoreRowKodMatbea, TransPos, Indicator, 0, 0, 0,
-                                                 "", "", EX_Param2, "", "", "", "",
-                                                 OffLineApprovalCode, RefId, FailReason,
-                                                 ValueDate, TRNcode, Confirmation, UID_Param_5)
+                    answer = gWS.OBMENO_AshEMV_CNP_Transaction(TerminalNum, TerminalPassword,
+                                                     MultiGUID, 0, EX_Card_number, EX_expirationDate, EX_Trans_Amount,
+                                                     ORG_Param1, ORG_Param2,
+                                                     EX_Param1,
+                                                     TransLimit, RestoreRowTotal, RestoreRowType, RestoreRowKodMatbea, TransPos, Indicator, 0, 0, 0,
+                                                     "", "", EX_Param2, "", "", "", "",
+                                                     OffLineApprovalCode, RefId, FailReason,
+                                                     ValueDate, TRNcode, Confirmation, UID_Param_5)
 
-                sMsg = ""
+                    sMsg = ""
 
-                EachHokAmount = Format(EX_Trans_Amount, "#####0.00")
+                    EachHokAmount = Format(EX_Trans_Amount, "#####0.00")
 
-                sMsg = ""
-                ' RefId must be numeric or CInt throws and the whole run ends in the Catch. It is
-                ' padded to three digits, for example 7 gives "007", so every result line starts
-                ' with a three-digit code and approved lines start with "000".
-                sMsg = sMsg & CInt(RefId).ToString("000") & " "
-                sMsg = sMsg & StringFormat(CardSuffix, 4, "L") & " "
-                sMsg = sMsg & StringFormat(EachHokAmount, 9, "R") & " "
-                sMsg = sMsg & EX_Param2 + vbCrLf
-                WholeSimplifiedResults = WholeSimplifiedResults & sMsg
+                    sMsg = ""
+                    ' RefId must be numeric or CInt throws and the line goes to the FAIL list. It is
+                    ' padded to three digits, for example 7 gives "007", so every result line starts
+                    ' with a three-digit code and approved lines start with "000".
+                    sMsg = sMsg & CInt(RefId).ToString("000") & " "
+                    sMsg = sMsg & StringFormat(CardSuffix, 4, "L") & " "
+                    sMsg = sMsg & StringFormat(EachHokAmount, 9, "R") & " "
+                    sMsg = sMsg & EX_Param2 + vbCrLf
+                    WholeSimplifiedResults = WholeSimplifiedResults & sMsg
 
-                ' A line counts as approved only when both the call result and RefId are zero. Any
-                ' other combination goes to the FAIL list, even if the call itself returned 0.
-                If (answer = 0 And RefId = 0) Then
-                    ' OK Transaction
-                    RestoreOKResults = RestoreOKResults & sMsg
-                    RestoreOKTotal = RestoreOKTotal + EX_Trans_Amount
-                    OK_Rows_Counter = OK_Rows_Counter + 1
+                    ' A line counts as approved only when both the call result and RefId are zero. Any
+                    ' other combination goes to the FAIL list, even if the call itself returned 0.
+                    If (answer = 0 And RefId = 0) Then
+                        ' OK Transaction
+                        RestoreOKResults = RestoreOKResults & sMsg
+                        RestoreOKTotal = RestoreOKTotal + EX_Trans_Amount
+                        OK_Rows_Counter = OK_Rows_Counter + 1
 
-                Else
-                    ' Transaction declined
-                    RestoreFailResults = RestoreFailResults & sMsg
+                    Else
+                        ' Transaction declined
+                        RestoreFailResults = RestoreFailResults & sMsg
 
-                    ' Totals are net sums, so refunds lower them. For example, 100.00 and -30.00
-                    ' give 70.00.
-                    RestoreFailTotal = RestoreFailTotal + EX_Trans_Amount
+                        ' Totals are net sums, so refunds lower them. For example, 100.00 and -30.00
+                        ' give 70.00.
+                        RestoreFailTotal = RestoreFailTotal + EX_Trans_Amount
+                        FAIL_Rows_Counter = FAIL_Rows_Counter + 1
+                        ' Each failed entry takes three lines: the result line, the reason and a
+                        ' 40-dash separator. Each approved entry takes one line.
+                        RestoreFailResults = RestoreFailResults & FailReason & vbCrLf
+                        RestoreFailResults = RestoreFailResults & (New String("-"c, 40)) & vbCrLf
+
+                    End If
+                Catch ex As Exception
+                    ' A line that can't be read, or whose answer can't be read, goes to the FAIL list
+                    ' as it stands, with the reason, and the run goes on, so the lines already charged
+                    ' keep their results.
+                    sMsg = sLine(i) & vbCrLf
+                    WholeSimplifiedResults = WholeSimplifiedResults & sMsg
+                    RestoreFailResults = RestoreFailResults & sMsg & ex.Message & vbCrLf & (New String("-"c, 40)) & vbCrLf
                     FAIL_Rows_Counter = FAIL_Rows_Counter + 1
-                    ' Each failed entry takes three lines: the result line, the reason and a
-                    ' 40-dash separator. Each approved entry takes one line.
-                    RestoreFailResults = RestoreFailResults & FailReason & vbCrLf
-                    RestoreFailResults = RestoreFailResults & (New String("-"c, 40)) & vbCrLf
-
-                End If
+                End Try
 
             Next
 
@@ -404,14 +414,13 @@ Partial Public Class Form1
             MultiTransResultsForm.lbFAIL.SelectedIndex = -1
             MultiTransResultsForm.lbOK.SelectedIndex = -1
 
-            ' Splitting on CR alone leaves the LF of each CrLf at the start of the next item.
-            sLine = RestoreOKResults.Split(Chr(13))
+            sLine = RestoreOKResults.Split(New String() {vbCrLf}, StringSplitOptions.None)
             For i = 0 To sLine.Length - 1
                 sMsg = sLine(i)
                 MultiTransResultsForm.lbOK.Items.Add(sMsg)
             Next
 
-            sLine = RestoreFailResults.Split(Chr(13))
+            sLine = RestoreFailResults.Split(New String() {vbCrLf}, StringSplitOptions.None)
             For i = 0 To sLine.Length - 1
                 sMsg = sLine(i)
                 MultiTransResultsForm.lbFAIL.Items.Add(sMsg)

@@ -545,6 +545,7 @@ NEXT_TNUM:
         Dim sRetBarCode As String = ""
         Dim sRetCode As String = ""
         Dim tNum As String = ""
+        Dim Attempts As Integer = 0
 
         Try
             tNum = TerminalNum
@@ -588,6 +589,17 @@ NEXT_TNUM:
             Do While iRet <> 0
                 'קבלת תוצאות השידור
                 iRet = gWS.OBMENO_AshEMV_GetLastTransmitResults(tNum, TerminalPassword, sResult, sRetBarCode, sRetCode)
+                If iRet <> 0 Then
+                    ' Attempts are 1 s apart, and every 30 of them the user may stop waiting. The
+                    ' server keeps the results, and the last dump can be retrieved later.
+                    Attempts += 1
+                    If Attempts Mod 30 = 0 AndAlso zMsg("תוצאות השידור לא התקבלו עדיין" & vbCrLf & "האם להמשיך להמתין?", "כן", "לא", Color.Red, Color.Yellow, True) <> 1 Then
+                        WaitForm.Close()
+                        Me.Enabled = True
+                        Exit Sub
+                    End If
+                    wait(1000)
+                End If
             Loop
             sResult = sResult.Replace(vbLf, vbCrLf)
 

@@ -44,6 +44,17 @@ Public Module Program
         Return ds.Tables("Table")
     End Function
 
+    ''' <summary>Runs a statement on the gateway stand-in's own file (its _ZG_ODQ only reads).</summary>
+    Public Sub StandInExec(q As String)
+        Using db As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Environment.GetEnvironmentVariable("OBMENO_DB"))
+            db.Open()
+            Using cmd As Mono.Data.Sqlite.SqliteCommand = db.CreateCommand()
+                cmd.CommandText = q
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
     ''' <summary>Starts a click that opens a modal form of type T and returns that form.</summary>
     Public Function OpenForm(Of T As Form)(owner As Form, click As Action) As T
         UI.Run(Sub() owner.BeginInvoke(click))

@@ -257,7 +257,18 @@ Public Class ServerDbTests
             Catch ex As Exception When TypeOf ex.GetBaseException() Is FileNotFoundException ' Notepad.exe: Windows only
             End Try
             Assert.Contains("אסמכתא " & ref, File.ReadAllText(dump))
+
+            ' The server takes a transmit whose results never come: the user may stop waiting.
+            StandInExec("delete from transmits")
+            StandInExec("create trigger NoReport before insert on transmits begin select raise(ignore); end")
+            ClearMessages()
+            UI.Run(Sub() f.BeginInvoke(Sub() f.btnSelfTransmit.PerformClick()))
+            Assert.True(UI.WaitFor(Function() UI.LastMessages().Contains("פעולת שידור הועברה בהצלחה לשרת")), UI.LastMessages())
+            UI.Answer = DialogResult.Cancel
+            Assert.True(UI.WaitFor(Function() UI.LastMessages().Contains("תוצאות השידור לא התקבלו עדיין") AndAlso f.Enabled, 60), UI.LastMessages())
         Finally
+            UI.Answer = DialogResult.OK
+            StandInExec("drop trigger if exists NoReport")
             UI.Run(Sub()
                        f.btnSelfTransmit.Enabled = False
                        f.chkEmvOpenDump.Checked = True

@@ -642,11 +642,14 @@ AfterCheck:
                 RC = -1
                 ANS_OK = False
                 ind = 0
-                ' Polls every 10 seconds for as long as ChkEMVHokResults returns False, with no
-                ' attempt cap. DoEvents keeps the form painting between attempts.
+                ' Polls every 10 seconds for as long as ChkEMVHokResults returns False, and every
+                ' third attempt the user may stop waiting. The marker file stays, so the batch is
+                ' resumed later. DoEvents keeps the form painting between attempts.
                 Do While ANS_OK = False
                     ANS_OK = ChkEMVHokResults(TerminalNum, TerminalPassword, FULL_Frequest, FN_ANS, zipFN_ANS)
                     If ANS_OK = False Then
+                        ind += 1
+                        If ind Mod 3 = 0 AndAlso zMsg("תוצאות עיבוד הקובץ לא התקבלו עדיין" & vbCrLf & "האם להמשיך להמתין?", "כן", "לא", Color.Red, Color.Yellow, True) <> 1 Then Exit Try
                         Application.DoEvents()
                         wait(10000)
                     End If

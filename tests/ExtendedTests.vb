@@ -390,6 +390,7 @@ Public Class MultiFileTests
     Public Sub MultiFile_HokModeSendsZipAndShowsResults()
         Dim f As Global.GarbeRio.Form1 = Program.Main()
         Dim fn As String = MakeReq("hok.REQ", "4580458045804580,1230,70,,H1", "4111111111111111,0120,30,,H2")
+        Dim pending As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "My GarbeRio", "FileTransID.dat")
         Try
             Load(f, fn)
             Dim r As Global.GarbeRio.MultiTransResultsForm = Send(f, True)
@@ -398,7 +399,23 @@ Public Class MultiFileTests
             CloseResults(f, r)
             Assert.Equal(1, Sql("select * from files where Kind='HOK' and Acked=1 and Request like '%H2%'").Rows.Count)
             Assert.True(File.Exists(fn & ".OLD"))
+
+            ' The server never answers a batch: every third poll the user may stop waiting, and the batch stays pending.
+            StandInExec("create trigger NoAnswer after insert on files begin update files set Acked = 1 where rowid = new.rowid; end")
+            Load(f, MakeReq("wait.REQ", "4580458045804580,1230,70,,W1"))
+            ClearMessages()
+            UI.Answer = DialogResult.Cancel
+            UI.Run(Sub()
+                       f.radioExecuteHOK.Checked = True
+                       f.chkEMV_HokRelease.Checked = True
+                       f.BeginInvoke(Sub() f.btnExternalFile.PerformClick())
+                   End Sub)
+            Assert.True(UI.WaitFor(Function() UI.LastMessages().Contains("תוצאות עיבוד הקובץ לא התקבלו עדיין") AndAlso f.TabControl1.Visible, 60), UI.LastMessages())
+            Assert.True(File.Exists(pending))
         Finally
+            UI.Answer = DialogResult.OK
+            StandInExec("drop trigger if exists NoAnswer")
+            File.Delete(pending)
             BackToEmv(f)
         End Try
     End Sub

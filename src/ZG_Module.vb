@@ -856,6 +856,8 @@ Module ZG_Module
             cookies.Add(response.Cookies)
             Dim reader As New StreamReader(response.GetResponseStream())
             Dim responseText As String = reader.ReadToEnd()
+            reader.Close()
+            response.Close()
             sRet = responseText
         Catch ex As Exception
             sRet = ex.Message
@@ -887,6 +889,8 @@ Module ZG_Module
             cookies.Add(response.Cookies)
             Dim reader As New StreamReader(response.GetResponseStream())
             Dim responseText As String = reader.ReadToEnd()
+            reader.Close()
+            response.Close()
             sRet = responseText
         Catch ex As Exception
             sRet = ex.Message
@@ -895,7 +899,7 @@ Module ZG_Module
     End Function
 
     Public Function TinyURL(ByVal url As String) As String
-        Dim address As String = "http://tinyurl.com/api-create.php?url=" & url.ToLower()
+        Dim address As String = "http://tinyurl.com/api-create.php?url=" & WebUtility.UrlEncode(url)
         Dim requestUrl As String = address
         Dim request As HttpWebRequest
         Dim response As HttpWebResponse
@@ -967,7 +971,7 @@ Module ZG_Module
     Public Function BankOfIsraelExchangeRate(ByRef DGV As DataGridView, ByRef dt As Date) As Boolean
         Try
             Dim rate As Double = 0
-            Dim url As String = "www.bankisrael.gov.il/heb.shearim/currency.php?rdate=" & Format(dt, "yyyyMMdd")
+            Dim url As String = "http://www.bankisrael.gov.il/heb.shearim/currency.php?rdate=" & Format(dt, "yyyyMMdd")
             Dim found As Boolean = False
             Dim ds As New DataSet("BankOfIsraelExchangeRate")
             ds.ReadXml(url)
@@ -977,7 +981,7 @@ Module ZG_Module
             ElseIf ds.Tables.Count > 0 Then
                 For i As Integer = 1 To 6
                     Dim prevDate As Date = dt.AddDays(-1 * i)
-                    Dim prevUrl As String = "www.bankisrael.gov.il/heb.shearim/currency.php?rdate=" & Format(prevDate, "yyyyMMdd")
+                    Dim prevUrl As String = "http://www.bankisrael.gov.il/heb.shearim/currency.php?rdate=" & Format(prevDate, "yyyyMMdd")
                     Dim prevDs As New DataSet("BankOfIsraelLoopExchangeRate")
                     prevDs.ReadXml(prevUrl)
                     If prevDs.Tables.Count > 1 Then
@@ -1354,7 +1358,7 @@ Module ZG_Module
             Using zip As Ionic.Zip.ZipFile = Ionic.Zip.ZipFile.Read(ZipFN)
                 For Each entry As Ionic.Zip.ZipEntry In zip
                     entry.Extract(TargetFolder)
-                    IO.File.Copy(TargetFolder & "\" & entry.FileName, TargetFN)
+                    IO.File.Copy(TargetFolder & "\" & entry.FileName, TargetFN, True)
                     IO.File.Delete(TargetFolder & "\" & entry.FileName)
                 Next
             End Using
@@ -1460,7 +1464,7 @@ Module ZG_Module
             For Each header As String In headers
                 table.Columns.Add(New DataColumn())
             Next
-            For Each row As String In lines
+            For Each row As String In lines.Skip(If(ReadFirstLine, 0, 1))
                 If row.Trim() <> "" Then
                     dr = table.NewRow()
                     line = row.Replace(Convert.ToString(ControlChars.Cr), "")
@@ -1680,8 +1684,8 @@ Module ZG_Module
         Try
             Dim doc As New XmlDocument()
             If ManifestFN = "" Then ManifestFN = AppExePath & ".manifest"
-            doc.Load(AppExePath & ".manifest")
-            doc.Load(exeName & ".manifest")
+            If File.Exists(AppExePath & ".manifest") Then doc.Load(AppExePath & ".manifest")
+            If File.Exists(exeName & ".manifest") Then doc.Load(exeName & ".manifest")
             doc.Load(ManifestFN)
             sVer = doc.ChildNodes.Item(1).ChildNodes.Item(0).Attributes.GetNamedItem("version").Value
             sRet = sVer
@@ -1727,8 +1731,8 @@ Module ZG_Module
         Dim Child_Tag_Sub As String = ""
 
         If strXML = "" Then Return ""
+        ' Names are matched without regard to case; the value keeps its own.
         Node2Search = Node2Search.ToLower
-        strXML = strXML.ToLower
 
         Dim movies As XmlTextReader = New XmlTextReader(New StringReader(strXML))
         movies.WhitespaceHandling = WhitespaceHandling.All
@@ -1741,14 +1745,14 @@ Module ZG_Module
         movies.Close()
 
         Dim nodeList As XmlNodeList
-        nodeList = xmlDoc.GetElementsByTagName(Node2Search)
+        nodeList = xmlDoc.GetElementsByTagName("*")
 
         Dim title As String = ""
         For Each node As XmlNode In nodeList
             Child_Tag_Name = node.Name
             Child_Tag_Val = node.InnerText
             Child_Tag_Sub = ""
-            If Child_Tag_Name <> "" And Child_Tag_Val <> "" Then
+            If Child_Tag_Name.ToLower = Node2Search And Child_Tag_Val <> "" Then
                 title = Child_Tag_Val
                 Exit For
             End If
@@ -2576,7 +2580,13 @@ Module ZG_Module
         Dim mstream As New System.IO.MemoryStream()
         Dim arrImage() As Byte = CType(blob, Byte())
         mstream.Write(arrImage, 0, Convert.ToInt32(arrImage.Length))
-        Dim bmp As New Bitmap(mstream, False)
+        mstream.Position = 0
+        ' GDI+ reads the stream again whenever the image is used, so a copy is kept before the
+        ' stream is disposed.
+        Dim bmp As Bitmap
+        Using img As New Bitmap(mstream, False)
+            bmp = New Bitmap(img)
+        End Using
         mstream.Dispose()
         Return bmp
     End Function

@@ -411,6 +411,8 @@ Public Class SystemChildRuns
     <ChildFact>
     Public Sub CloseOnYes()
         Dim f As Form1 = Program.Main()
+        ' Started from another folder, the title still shows the program's version.
+        Assert.StartsWith("GarbeRio-EMV (1.0.0.0)", UI.Run(Function() f.Text))
         Dim q As FormQAQA = UI.Run(Function() Global.GarbeRio.My.MyProject.Forms.FormQAQA)
         Assert.True(UI.Run(Function() q.Visible))
         ' An attached pin pad starts the tunnel (its stand-in keeps stunnel.pid while it runs).

@@ -617,8 +617,8 @@ ExFunc:
     End Function
 
     ''' <summary>
-    ''' Builds the older fixed-width record. Tag names and XML are both lowercased, so lookups
-    ''' ignore case and values come back in lower case. Empty input gives 139 "X"; status 447 or 120
+    ''' Builds the older fixed-width record. Tag names are matched without regard to case, and
+    ''' values keep their own. Empty input gives 139 "X"; status 447 or 120
     ''' gives the status followed by 136 "X". Other fields are appended as found, so widths hold
     ''' only when the library's values have their expected lengths.
     ''' </summary>
@@ -632,7 +632,7 @@ ExFunc:
         Dim ErrArr As String() = {"447", "120"}
         Dim repParameterJ As String = ""
         Try
-            iRes = AshEMV_XML_GetNodeValue("ashStatus".ToLower, ResXML.ToLower)
+            iRes = AshEMV_XML_GetNodeValue("ashStatus".ToLower, ResXML)
             If ErrArr.Contains(iRes) Then
                 'Here we know that we have an error
                 FullIntOT = iRes & StrDup(136, "X")
@@ -641,7 +641,7 @@ ExFunc:
 
             ' 777 is reported as "0". So are 41 to 47 when ParameterJ is 2.
             If iRes = "777" Then iRes = "0"
-            repParameterJ = AshEMV_XML_GetNodeValue("ParameterJ".ToLower, ResXML.ToLower)
+            repParameterJ = AshEMV_XML_GetNodeValue("ParameterJ".ToLower, ResXML)
             If repParameterJ = "2" Then
                 If iRes = "41" Or iRes = "42" Or iRes = "43" Or iRes = "44" Or iRes = "45" Or iRes = "46" Or iRes = "47" Then
                     iRes = "0"
@@ -653,7 +653,7 @@ ExFunc:
             FullIntOT = FullIntOT & StrDup(3 - Len(iRes), "0") & iRes
             FullIntOT = FullIntOT & "0"
 
-            iRes = AshEMV_XML_GetNodeValue("Pan".ToLower, ResXML.ToLower)
+            iRes = AshEMV_XML_GetNodeValue("Pan".ToLower, ResXML)
             If iRes <> "" Then
                 ' The last four PAN characters go behind 15 zeros, giving 19 characters.
                 iRes = Mid(iRes, Len(iRes) - 3, 4)
@@ -662,12 +662,12 @@ ExFunc:
                 iRes = StrDup(19, "X")
             End If
             FullIntOT = FullIntOT & iRes
-            FullIntOT = FullIntOT & AshEMV_XML_GetNodeValue("Brand".ToLower, ResXML.ToLower)
-            FullIntOT = FullIntOT & AshEMV_XML_GetNodeValue("Solek".ToLower, ResXML.ToLower)
+            FullIntOT = FullIntOT & AshEMV_XML_GetNodeValue("Brand".ToLower, ResXML)
+            FullIntOT = FullIntOT & AshEMV_XML_GetNodeValue("Solek".ToLower, ResXML)
             FullIntOT = FullIntOT & "000"
-            FullIntOT = FullIntOT & AshEMV_XML_GetNodeValue("ParameterJ".ToLower, ResXML.ToLower)
+            FullIntOT = FullIntOT & AshEMV_XML_GetNodeValue("ParameterJ".ToLower, ResXML)
 
-            iRes = AshEMV_XML_GetNodeValue("ExpirationDate".ToLower, ResXML.ToLower)
+            iRes = AshEMV_XML_GetNodeValue("ExpirationDate".ToLower, ResXML)
             ' Swaps the two-character halves: "2512" becomes "1225".
             iRes = Mid(iRes, 3, 2) & Mid(iRes, 1, 2)
             FullIntOT = FullIntOT & iRes
@@ -675,7 +675,7 @@ ExFunc:
             FullIntOT = FullIntOT & "0"
             FullIntOT = FullIntOT & "0"
 
-            iRes = AshEMV_XML_GetNodeValue("Amount".ToLower, ResXML.ToLower)
+            iRes = AshEMV_XML_GetNodeValue("Amount".ToLower, ResXML)
             ' Zero-padded to 8; a longer value throws, and the record ends before this field.
             iRes = StrDup(8 - Len(iRes), "0") & iRes
             FullIntOT = FullIntOT & iRes
@@ -684,22 +684,22 @@ ExFunc:
 
             FullIntOT = FullIntOT & StrDup(8, "0")
 
-            iRes = AshEMV_XML_GetNodeValue("Manpik".ToLower, ResXML.ToLower)
+            iRes = AshEMV_XML_GetNodeValue("Manpik".ToLower, ResXML)
             FullIntOT = FullIntOT & iRes
 
-            iRes = AshEMV_XML_GetNodeValue("TranType".ToLower, ResXML.ToLower)
+            iRes = AshEMV_XML_GetNodeValue("TranType".ToLower, ResXML)
             FullIntOT = FullIntOT & iRes
 
-            iRes = AshEMV_XML_GetNodeValue("CreditTerms".ToLower, ResXML.ToLower)
+            iRes = AshEMV_XML_GetNodeValue("CreditTerms".ToLower, ResXML)
             FullIntOT = FullIntOT & iRes
 
             FullIntOT = FullIntOT & "0"
 
-            iRes = AshEMV_XML_GetNodeValue("Currency".ToLower, ResXML.ToLower)
+            iRes = AshEMV_XML_GetNodeValue("Currency".ToLower, ResXML)
             ' "1" only for "376", the value the batch path sends.
             If iRes = "376" Then FullIntOT = FullIntOT & "1" Else FullIntOT = FullIntOT & "0"
 
-            iRes = AshEMV_XML_GetNodeValue("PANEntryMode".ToLower, ResXML.ToLower)
+            iRes = AshEMV_XML_GetNodeValue("PANEntryMode".ToLower, ResXML)
             ' Cut to two characters, and a single character gets a leading zero: "5" becomes "05".
             iRes = Mid(iRes, 1, 2)
             If iRes.Length = 1 Then iRes = "0" & iRes
@@ -710,28 +710,28 @@ ExFunc:
             FullIntOT = FullIntOT & " "
             FullIntOT = FullIntOT & " "
 
-            iRes = AshEMV_XML_GetNodeValue("AuthManpikNo".ToLower, ResXML.ToLower)
+            iRes = AshEMV_XML_GetNodeValue("AuthManpikNo".ToLower, ResXML)
             ' A missing number becomes seven zeros; a present one is appended unpadded.
             If iRes.Trim = "" Then iRes = "0000000"
             FullIntOT = FullIntOT & iRes
 
-            Dim FirstPaymentStr As String = AshEMV_XML_GetNodeValue("FirstPayment".ToLower, ResXML.ToLower).Trim
+            Dim FirstPaymentStr As String = AshEMV_XML_GetNodeValue("FirstPayment".ToLower, ResXML).Trim
             FirstPaymentStr = StrDup(8 - FirstPaymentStr.Length, "0") & FirstPaymentStr
             FullIntOT = FullIntOT & FirstPaymentStr
 
-            Dim NotFirstPaymentStr As String = AshEMV_XML_GetNodeValue("NotFirstPayment".ToLower, ResXML.ToLower).Trim
+            Dim NotFirstPaymentStr As String = AshEMV_XML_GetNodeValue("NotFirstPayment".ToLower, ResXML).Trim
             NotFirstPaymentStr = StrDup(8 - NotFirstPaymentStr.Length, "0") & NotFirstPaymentStr
             FullIntOT = FullIntOT & NotFirstPaymentStr
 
-            iRes = AshEMV_XML_GetNodeValue("NoPayments".ToLower, ResXML.ToLower).Trim
+            iRes = AshEMV_XML_GetNodeValue("NoPayments".ToLower, ResXML).Trim
             iRes = StrDup(2 - iRes.Length, "0") & iRes
             FullIntOT = FullIntOT & iRes
 
-            FullIntOT = FullIntOT & AshEMV_XML_GetNodeValue("FileNo".ToLower, ResXML.ToLower)
-            FullIntOT = FullIntOT & AshEMV_XML_GetNodeValue("TermNo".ToLower, ResXML.ToLower)
-            FullIntOT = FullIntOT & AshEMV_XML_GetNodeValue("TermSeq".ToLower, ResXML.ToLower)
+            FullIntOT = FullIntOT & AshEMV_XML_GetNodeValue("FileNo".ToLower, ResXML)
+            FullIntOT = FullIntOT & AshEMV_XML_GetNodeValue("TermNo".ToLower, ResXML)
+            FullIntOT = FullIntOT & AshEMV_XML_GetNodeValue("TermSeq".ToLower, ResXML)
 
-            iRes = AshEMV_XML_GetNodeValue("CardName".ToLower, ResXML.ToLower)
+            iRes = AshEMV_XML_GetNodeValue("CardName".ToLower, ResXML)
             ' Pads with spaces on the left and then keeps the last 15, so long names lose their
             ' start.
             iRes = StrDup(15, " ") & iRes
@@ -739,7 +739,7 @@ ExFunc:
             lenErr = iRes.Length
             FullIntOT = FullIntOT & iRes
 
-            iRes = AshEMV_XML_GetNodeValue("spType".ToLower, ResXML.ToLower)
+            iRes = AshEMV_XML_GetNodeValue("spType".ToLower, ResXML)
             If iRes = "99" Then
                 FullIntOT = FullIntOT & "1"     'GOOD.J4=TRUE
             Else
@@ -751,7 +751,7 @@ ExFunc:
             FullIntOT = FullIntOT.Replace("-", "")
 
             'Get Addendum1Settl
-            iRes = AshEMV_XML_GetNodeValue("Addendum1Settl".ToLower(), ResXML.ToLower())
+            iRes = AshEMV_XML_GetNodeValue("Addendum1Settl".ToLower(), ResXML)
             ' Cut or space-padded to exactly 19. This comes after the dash removal, so its dashes
             ' stay.
             If iRes.Length > 19 Then iRes = Mid(iRes, 1, 19)
@@ -767,9 +767,9 @@ ExFunc:
     End Function
 
     ''' <summary>
-    ''' Returns the text of the first element with this tag name whose text is not empty. Returns ""
-    ''' for a missing tag, empty input or XML that does not parse. GetElementsByTagName is
-    ''' case-sensitive.
+    ''' Returns the text of the first element with this tag name, matched without regard to case,
+    ''' whose text is not empty. Returns "" for a missing tag, empty input or XML that does not
+    ''' parse.
     ''' </summary>
     Public Function AshEMV_XML_GetNodeValue(ByVal Node2Search As String, ByVal strXML As String) As String
         Dim szXML As String = ""
@@ -787,7 +787,7 @@ ExFunc:
 
             reader.Close()
 
-            Dim elemList As XmlNodeList = doc.GetElementsByTagName(Node2Search)
+            Dim elemList As XmlNodeList = doc.GetElementsByTagName("*")
             Dim CheckValue As String = ""
 
             For Each xNode As XmlNode In elemList
@@ -796,7 +796,7 @@ ExFunc:
                 xNodeInnerText = xNode.InnerText()
                 ErrStr = ""
 
-                If Not xNodeName = "" And Not xNodeInnerText = "" Then
+                If xNodeName.ToLower = Node2Search.ToLower And Not xNodeInnerText = "" Then
                     CheckValue = xNodeInnerText
                     Exit For
                 End If

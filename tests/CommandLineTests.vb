@@ -25,7 +25,7 @@ Public Class CommandLineTests
             Dim ans As String = File.ReadAllText(outFN).TrimEnd()
             Assert.StartsWith("000", ans)
             Assert.Equal("013", ans.Substring(60, 3))   ' transaction type 01, credit terms 3
-            Assert.EndsWith("ref7", ans)
+            Assert.EndsWith("REF7", ans)
             For Each fn As String In {"mNote.txt", "cNote.txt", "mNote.JPG", "cNote.JPG"}
                 Assert.True(File.Exists(Path.Combine(dir, fn)), fn & " missing: " & c.Files())
             Next

@@ -163,13 +163,7 @@ Public Class TokenTests
                        f.btnTokenCreate.PerformClick()
                    End Sub)
             ' The token is made old on the stand-in's own file (its _ZG_ODQ only reads).
-            Using db As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Environment.GetEnvironmentVariable("OBMENO_DB"))
-                db.Open()
-                Dim cmd As Mono.Data.Sqlite.SqliteCommand = db.CreateCommand()
-                cmd.CommandText = "update tokens set Created='2000-01-01 00:00:00' where PAN=@pan"
-                cmd.Parameters.AddWithValue("@pan", NEWPAN)
-                Assert.Equal(1, cmd.ExecuteNonQuery())
-            End Using
+            Assert.Equal(1, StandInExec("update tokens set Created='2000-01-01 00:00:00' where PAN=@p0", NEWPAN))
             ClearMessages()
             UI.Run(Sub() f.btnTokenQuery.PerformClick())
             Assert.Contains("1000,2,998", UI.LastMessages())

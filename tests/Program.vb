@@ -44,16 +44,22 @@ Public Module Program
         Return ds.Tables("Table")
     End Function
 
-    ''' <summary>Runs a statement on the gateway stand-in's own file (its _ZG_ODQ only reads).</summary>
-    Public Sub StandInExec(q As String)
+    ''' <summary>
+    ''' Runs a statement on the gateway stand-in's own file (its _ZG_ODQ only reads), with its
+    ''' values as @p0, @p1 and so on; returns the rows it changed.
+    ''' </summary>
+    Public Function StandInExec(q As String, ParamArray values() As Object) As Integer
         Using db As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Environment.GetEnvironmentVariable("OBMENO_DB"))
             db.Open()
             Using cmd As Mono.Data.Sqlite.SqliteCommand = db.CreateCommand()
                 cmd.CommandText = q
-                cmd.ExecuteNonQuery()
+                For i As Integer = 0 To values.Length - 1
+                    cmd.Parameters.AddWithValue("@p" & i, values(i))
+                Next
+                Return cmd.ExecuteNonQuery()
             End Using
         End Using
-    End Sub
+    End Function
 
     ''' <summary>Starts a click that opens a modal form of type T and returns that form.</summary>
     Public Function OpenForm(Of T As Form)(owner As Form, click As Action) As T
